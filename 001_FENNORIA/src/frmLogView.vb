@@ -947,16 +947,16 @@ Public Class frmLogView
     Private Function search_compare(ByVal search As SearchCondition, ByVal logItem As LogData) As Boolean
         ' Byte 14 holds the length. A row shorter than the searched length never matches, and byte
         ' 14 is left out of the byte loop below.
-        If search.Item(14) > logItem.DLC Then
+        If search.SearchBin(14) > logItem.DLC Then
             Return False
         End If
 
         For intI As Integer = 0 To logItem.LogDataArray.Length - 1
             If intI <> 14 Then
-                ' Per-byte rule: search.Item must equal the row byte ORed with the mask byte.
+                ' Per-byte rule: search.SearchBin must equal the row byte ORed with the mask byte.
                 ' Example: mask 0x0F with row byte 0x37 gives 0x3F, so only a search byte of 0x3F
                 ' matches.
-                If (search.Item(intI) Xor (logItem.LogDataArray(intI) Or search.SearchMaskBin(intI))) <> 0 Then
+                If (search.SearchBin(intI) Xor (logItem.LogDataArray(intI) Or search.SearchMaskBin(intI))) <> 0 Then
                     Return False
                 End If
             End If
@@ -1110,7 +1110,7 @@ Public Class frmLogView
 
             For intI As Integer = 0 To 3
 
-                If _viewFilter.Item(intI) = ViewFilter.En_Dis.ENABLE Then
+                If _viewFilter.ViewFilterItemEnable(intI) = ViewFilter.En_Dis.ENABLE Then
                     isChannelActive = False
                     isIDFormatActive = False
                     isIDActive = False
@@ -1207,7 +1207,7 @@ Public Class frmLogView
 
             For intI As Integer = 0 To 3
 
-                If _viewFilter.Item(intI) = ViewFilter.En_Dis.ENABLE Then
+                If _viewFilter.ViewFilterItemEnable(intI) = ViewFilter.En_Dis.ENABLE Then
                     isChannelActive = False
                     isIDFormatActive = False
                     isIDActive = False

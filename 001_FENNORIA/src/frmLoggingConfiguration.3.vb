@@ -92,7 +92,7 @@ Partial Public Class frmLoggingConfiguration
         cmbLoggingConfigurationCAN1LoggingReceiveACK.Items.Add(STR_ACK_OFF)
 
         '現在の設定値に合わせる
-        chkLoggingConfigurationCAN1LoggingEnable.Checked = Enable_DisableToBool(_loggingConf.Logging(0))
+        chkLoggingConfigurationCAN1LoggingEnable.Checked = Enable_DisableToBool(_loggingConf.CANxEnable(0))
         ' SelectedIndex is the stored value itself, so it only works while the Add order above
         ' matches the device encoding: 0 is 125Kbps and 3 is 1000Kbps. A stored value below -1 or
         ' above 3 makes ComboBox throw ArgumentOutOfRangeException, and then Load stops before the

@@ -114,29 +114,29 @@ Partial Public Class frmLoggingConfiguration
         Me.clmLoggingConfigurationCAN1DataFilterconditional8.Items.Add(STR_NOTEQUAL)
 #End Region
 
-        Me.chkLoggingConfigurationCAN1ReceiveFilterEnable.Checked = Enable_DisableToBool(Me._loggingConf.CANxReceiveFilterEnable(LoggingConfiguration.Can_Channel.CAN_CH1))
+        Me.chkLoggingConfigurationCAN1ReceiveFilterEnable.Checked = Enable_DisableToBool(Me._loggingConf.CANxReceiveFilterEnable(LoggingConfiguration.CanChannel.CH1))
 
         'Receive Filter
         For Cnt = 0 To 15
             ' NULL slots add no row, so a grid row index equals the slot index Cnt only while no
             ' earlier slot is NULL.
-            If (Me._loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt) <> LoggingConfiguration.En_Dis.NULL) Then
-                If Me._loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt) = LoggingConfiguration.En_Dis.ENABLE Then
+            If (Me._loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.CanChannel.CH1, Cnt) <> LoggingConfiguration.En_Dis.NULL) Then
+                If Me._loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.CanChannel.CH1, Cnt) = LoggingConfiguration.En_Dis.ENABLE Then
                     itemArray(0) = True
                 Else
                     itemArray(0) = False
                 End If
-                If Me._loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt) = LoggingConfiguration.CanFilterReceive.RECEIVE Then
+                If Me._loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH1, Cnt) = LoggingConfiguration.CanFilterReceive.RECEIVE Then
                     itemArray(1) = STR_RECEIVE
                 Else
                     itemArray(1) = STR_DISCARD
                 End If
                 ' "X" gives uppercase hex with no leading zeros; the padding below depends on the
                 ' ID format read next.
-                itemArray(3) = String.Format("{0:X}", Me._loggingConf.CANxReceiveFilterCanID(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt))
-                itemArray(4) = String.Format("{0:X}", Me._loggingConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt))
+                itemArray(3) = String.Format("{0:X}", Me._loggingConf.CANxReceiveFilterCanID(LoggingConfiguration.CanChannel.CH1, Cnt))
+                itemArray(4) = String.Format("{0:X}", Me._loggingConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.CanChannel.CH1, Cnt))
 
-                If Me._loggingConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt) = LoggingConfiguration.CanIdFormat.STANDARD Then
+                If Me._loggingConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.CanChannel.CH1, Cnt) = LoggingConfiguration.CanIdFormat.STANDARD Then
                     itemArray(2) = STR_STANDARD
                     ' Three hex digits cover an 11-bit standard ID, and eight cover a 29-bit
                     ' extended one. For example, 0x1A shows as "01A" standard or "0000001A"
@@ -152,9 +152,9 @@ Partial Public Class frmLoggingConfiguration
                 ' RECEIVE_DATA falls into the Else branch above and shows as Discard until this
                 ' check replaces it, so this block must stay after that one. Only RECEIVE_DATA
                 ' rows get a data filter number; every other process shows "-".
-                If Me._loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA Then
+                If Me._loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH1, Cnt) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA Then
                     itemArray(1) = STR_RECEIVE_DATA
-                    Select Case Me._loggingConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.Can_Channel.CAN_CH1, Cnt)
+                    Select Case Me._loggingConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH1, Cnt)
                         Case LoggingConfiguration.CanDataFilter.FILTER_0
                             itemArray(5) = "0"
                         Case LoggingConfiguration.CanDataFilter.FILTER_1
@@ -187,13 +187,13 @@ Partial Public Class frmLoggingConfiguration
 
         'Data Filter
         For CntNo = 0 To 7
-            If Me._loggingConf.CANxDataFilterCount(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo) = 0 Then
+            If Me._loggingConf.CANxDataFilterCount(LoggingConfiguration.CanChannel.CH1, CntNo) = 0 Then
                 Continue For
             End If
-            For Cnt = 0 To Me._loggingConf.CANxDataFilterCount(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo) - 1
+            For Cnt = 0 To Me._loggingConf.CANxDataFilterCount(LoggingConfiguration.CanChannel.CH1, CntNo) - 1
                 ' Each case sets both cell 0 and cell 5 because the array is reused from row to
                 ' row.
-                Select Case Me._loggingConf.CANxDataFilterconditional(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt)
+                Select Case Me._loggingConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt)
                     Case LoggingConfiguration.conditionalexpression.MORE
                         itemArray02(0) = STR_MORE
                         itemArray02(5) = " "
@@ -204,11 +204,11 @@ Partial Public Class frmLoggingConfiguration
                         itemArray02(0) = STR_UNDER
                         ' Data2 is shown only for the two range conditions, UNDER and OVER.
                         ' Single-value conditions leave the cell as a single space.
-                        itemArray02(5) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData2(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                        itemArray02(5) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                         itemArray02(5) = itemArray02(5).ToString.PadLeft(8, "0"c)
                     Case LoggingConfiguration.conditionalexpression.OVER
                         itemArray02(0) = STR_OVER
-                        itemArray02(5) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData2(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                        itemArray02(5) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                         itemArray02(5) = itemArray02(5).ToString.PadLeft(8, "0"c)
                     Case LoggingConfiguration.conditionalexpression.EQUAL
                         itemArray02(0) = STR_EQUAL
@@ -220,31 +220,31 @@ Partial Public Class frmLoggingConfiguration
 
                 ' "D" gives plain decimal text. Size is padded to two digits, so 5 becomes "05",
                 ' and Data1 to eight digits, so 255 becomes "00000255".
-                itemArray02(1) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterByte(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                itemArray02(1) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterByte(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                 itemArray02(1) = itemArray02(1).ToString.PadLeft(1, "0"c)
-                itemArray02(2) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterBit(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                itemArray02(2) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterBit(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                 itemArray02(2) = itemArray02(2).ToString.PadLeft(1, "0"c)
-                itemArray02(3) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterSize(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                itemArray02(3) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                 itemArray02(3) = itemArray02(3).ToString.PadLeft(2, "0"c)
-                itemArray02(4) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData1(LoggingConfiguration.Can_Channel.CAN_CH1, CntNo, Cnt))
+                itemArray02(4) = String.Format("{0:D}", Me._loggingConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH1, CntNo, Cnt))
                 itemArray02(4) = itemArray02(4).ToString.PadLeft(8, "0"c)
 
                 Select Case CntNo
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_0
+                    Case LoggingConfiguration.CanDataFilter.FILTER_0
                         Me.dgvLoggingConfigurationCAN1dataFilter01.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_1
+                    Case LoggingConfiguration.CanDataFilter.FILTER_1
                         Me.dgvLoggingConfigurationCAN1dataFilter02.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_2
+                    Case LoggingConfiguration.CanDataFilter.FILTER_2
                         Me.dgvLoggingConfigurationCAN1dataFilter03.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_3
+                    Case LoggingConfiguration.CanDataFilter.FILTER_3
                         Me.dgvLoggingConfigurationCAN1dataFilter04.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_4
+                    Case LoggingConfiguration.CanDataFilter.FILTER_4
                         Me.dgvLoggingConfigurationCAN1dataFilter05.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_5
+                    Case LoggingConfiguration.CanDataFilter.FILTER_5
                         Me.dgvLoggingConfigurationCAN1dataFilter06.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_6
+                    Case LoggingConfiguration.CanDataFilter.FILTER_6
                         Me.dgvLoggingConfigurationCAN1dataFilter07.Rows.Add(itemArray02)
-                    Case LoggingConfiguration.Filter_No.FILTER_NO_7
+                    Case LoggingConfiguration.CanDataFilter.FILTER_7
                         Me.dgvLoggingConfigurationCAN1dataFilter08.Rows.Add(itemArray02)
                 End Select
             Next
@@ -273,22 +273,22 @@ Partial Public Class frmLoggingConfiguration
             Me.clmLoggingConfigurationCAN1SendDLC.Items.Add(i.ToString)
         Next i
 
-        Me.chkLoggingConfigurationCAN1SendEnable.Checked = Enable_DisableToBool(Me._loggingConf.CANxSendEnable(LoggingConfiguration.Can_Channel.CAN_CH1))
-        Me.txtLoggingConfigurationCAN1SendCycle.Text = PropertyValueToString(Me._loggingConf.CANxSendCycle(LoggingConfiguration.Can_Channel.CAN_CH1))
+        Me.chkLoggingConfigurationCAN1SendEnable.Checked = Enable_DisableToBool(Me._loggingConf.CANxSendEnable(LoggingConfiguration.CanChannel.CH1))
+        Me.txtLoggingConfigurationCAN1SendCycle.Text = PropertyValueToString(Me._loggingConf.CANxSendCycle(LoggingConfiguration.CanChannel.CH1))
 
         For i As Integer = 0 To 7
 
-            If Me._loggingConf.CANxSendItemEnable(LoggingConfiguration.Can_Channel.CAN_CH1, i) <> LoggingConfiguration.En_Dis.NULL Then
+            If Me._loggingConf.CANxSendItemEnable(LoggingConfiguration.CanChannel.CH1, i) <> LoggingConfiguration.En_Dis.NULL Then
 
-                If Me._loggingConf.CANxSendItemEnable(LoggingConfiguration.Can_Channel.CAN_CH1, i) = LoggingConfiguration.En_Dis.ENABLE Then
+                If Me._loggingConf.CANxSendItemEnable(LoggingConfiguration.CanChannel.CH1, i) = LoggingConfiguration.En_Dis.ENABLE Then
                     itemArray(0) = True
                 Else
                     itemArray(0) = False
                 End If
 
-                itemArray(2) = String.Format("{0:X}", Me._loggingConf.CANxSendCanID(LoggingConfiguration.Can_Channel.CAN_CH1, i))
+                itemArray(2) = String.Format("{0:X}", Me._loggingConf.CANxSendCanID(LoggingConfiguration.CanChannel.CH1, i))
 
-                If Me._loggingConf.CANxSendCanIDFormat(LoggingConfiguration.Can_Channel.CAN_CH1, i) = LoggingConfiguration.CanIdFormat.STANDARD Then
+                If Me._loggingConf.CANxSendCanIDFormat(LoggingConfiguration.CanChannel.CH1, i) = LoggingConfiguration.CanIdFormat.STANDARD Then
                     itemArray(1) = STR_STANDARD
                     itemArray(2) = itemArray(2).ToString.PadLeft(3, "0"c)
                 Else
@@ -298,13 +298,13 @@ Partial Public Class frmLoggingConfiguration
 
                 ' ToString makes the DLC cell value a string, so it matches the string items added
                 ' above.
-                itemArray(3) = Me._loggingConf.CANxSendDLC(LoggingConfiguration.Can_Channel.CAN_CH1, i).ToString
+                itemArray(3) = Me._loggingConf.CANxSendDLC(LoggingConfiguration.CanChannel.CH1, i).ToString
                 p_data = ""
                 ' Each byte becomes two hex digits plus a space. For example, DLC 3 with bytes
                 ' 0x01, 0xAB, 0x10 gives "01 AB 10 ", and Trim removes the last space. DLC 0
                 ' leaves the cell empty.
-                For num As Integer = 0 To Me._loggingConf.CANxSendDLC(LoggingConfiguration.Can_Channel.CAN_CH1, i) - 1
-                    p_data &= String.Format("{0:X2}", Me._loggingConf.CANxSendData(LoggingConfiguration.Can_Channel.CAN_CH1, i, num)) & " "
+                For num As Integer = 0 To Me._loggingConf.CANxSendDLC(LoggingConfiguration.CanChannel.CH1, i) - 1
+                    p_data &= String.Format("{0:X2}", Me._loggingConf.CANxSendData(LoggingConfiguration.CanChannel.CH1, i, num)) & " "
                 Next
                 itemArray(4) = p_data.Trim
 
@@ -340,16 +340,16 @@ Partial Public Class frmLoggingConfiguration
         Me.cmbLoggingConfigurationCAN2LoggingReceiveACK.Items.Add(STR_ACK_OFF)
 
 
-        Me.chkLoggingConfigurationCAN2LoggingEnable.Checked = Enable_DisableToBool(Me._loggingConf(LoggingConfiguration.Can_Channel.CAN_CH2))
+        Me.chkLoggingConfigurationCAN2LoggingEnable.Checked = Enable_DisableToBool(Me._loggingConf(LoggingConfiguration.CanChannel.CH2))
         ' SelectedIndex is taken straight from the enum's numeric value, so the Add order above
         ' must match the enum order (0 is 125Kbps, 3 is 1000Kbps). A value outside 0 to 3 makes
         ' the setter throw ArgumentOutOfRangeException.
-        Me.cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex = CInt(Me._loggingConf.CANxBaudrate(LoggingConfiguration.Can_Channel.CAN_CH2))
+        Me.cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex = CInt(Me._loggingConf.CANxBaudrate(LoggingConfiguration.CanChannel.CH2))
         ' Same rule for the sample point: enum value 0 selects 60% and 5 selects 85%, and anything
         ' above 5 throws.
-        Me.cmbLoggingConfigurationCAN2LoggingSamplePoint.SelectedIndex = CInt(Me._loggingConf.CANxSamplepoint(LoggingConfiguration.Can_Channel.CAN_CH2))
+        Me.cmbLoggingConfigurationCAN2LoggingSamplePoint.SelectedIndex = CInt(Me._loggingConf.CANxSamplepoint(LoggingConfiguration.CanChannel.CH2))
         ' Same rule for the acknowledge setting: value 0 selects ON and 1 selects OFF.
-        Me.cmbLoggingConfigurationCAN2LoggingReceiveACK.SelectedIndex = CInt(Me._loggingConf.CANxReceiveACK(LoggingConfiguration.Can_Channel.CAN_CH2))
+        Me.cmbLoggingConfigurationCAN2LoggingReceiveACK.SelectedIndex = CInt(Me._loggingConf.CANxReceiveACK(LoggingConfiguration.CanChannel.CH2))
 
 
     End Sub

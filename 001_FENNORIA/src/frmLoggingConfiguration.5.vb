@@ -114,20 +114,20 @@ Partial Public Class frmLoggingConfiguration
 
         ''''''' R e c e i v e F i l t e r'''''''''''''''''''''''''''''''' 
         chkLoggingConfigurationCAN2ReceiveFilterEnable.Checked = _
-            Enable_DisableToBool(_loggingConf.CANxReceiveFilterEnable(CH2))
+            Enable_DisableToBool(_loggingConf.CANxReceiveFilterEnable(LoggingConfiguration.CanChannel.CH2))
         For i = 0 To 15
             ' Slots marked NULL are empty and get no row, so a grid row index equals the slot
             ' index only while no earlier slot is empty.
-            If (_loggingConf.CANxReceiveFilterItemEnable(CH2, i) <> LoggingConfiguration.En_Dis.NULL) Then
+            If (_loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.CanChannel.CH2, i) <> LoggingConfiguration.En_Dis.NULL) Then
 
                 ' Any state other than ENABLE leaves the enable box unchecked.
-                If (_loggingConf.CANxReceiveFilterItemEnable(CH2, i) = LoggingConfiguration.En_Dis.ENABLE) Then
+                If (_loggingConf.CANxReceiveFilterItemEnable(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.En_Dis.ENABLE) Then
                     aryReceiveFilter(0) = True
                 Else
                     aryReceiveFilter(0) = False
                 End If
 
-                If (_loggingConf.CANxReceiveFilterProcess(CH2, i) = LoggingConfiguration.CanFilterReceive.RECEIVE) Then
+                If (_loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.CanFilterReceive.RECEIVE) Then
                     aryReceiveFilter(1) = STR_RECEIVE
                 Else
                     aryReceiveFilter(1) = STR_DISCARD
@@ -136,10 +136,10 @@ Partial Public Class frmLoggingConfiguration
                 ' IDs and masks are shown as hex, padded to 3 digits for standard and 8 for
                 ' extended format; e.g. ID 0x12 becomes "012" or "00000012". PadLeft never cuts,
                 ' so a wider value shows in full.
-                aryReceiveFilter(3) = String.Format("{0:X}", _loggingConf.CANxReceiveFilterCanID(CH2, i))
-                aryReceiveFilter(4) = String.Format("{0:X}", _loggingConf.CANxReceiveFilterCanIDMask(CH2, i))
+                aryReceiveFilter(3) = String.Format("{0:X}", _loggingConf.CANxReceiveFilterCanID(LoggingConfiguration.CanChannel.CH2, i))
+                aryReceiveFilter(4) = String.Format("{0:X}", _loggingConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.CanChannel.CH2, i))
 
-                If (_loggingConf.CANxReceiveFilterCanIDFormat(CH2, i) = LoggingConfiguration.CanIdFormat.STANDARD) Then
+                If (_loggingConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.CanIdFormat.STANDARD) Then
                     aryReceiveFilter(2) = STR_STANDARD
                     aryReceiveFilter(3) = aryReceiveFilter(3).ToString().PadLeft(3, Chr(ASCII_zero))
                     aryReceiveFilter(4) = aryReceiveFilter(4).ToString().PadLeft(3, Chr(ASCII_zero))
@@ -152,12 +152,12 @@ Partial Public Class frmLoggingConfiguration
                 ' This must stay after the Receive/Discard choice above: that step shows every
                 ' process other than RECEIVE as Discard, and this one replaces it for
                 ' RECEIVE_DATA.
-                If (_loggingConf.CANxReceiveFilterProcess(CH2, i) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA) Then
+                If (_loggingConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA) Then
                     aryReceiveFilter(1) = STR_RECEIVE_DATA
                     ' The data filter column only carries a number for RECEIVE_DATA entries; all
                     ' other cases and unknown values show "-", which is why "-" is one of the
                     ' column's items.
-                    Select Case _loggingConf.CANxReceiveFilterCanDataFilter(CH2, i)
+                    Select Case _loggingConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, i)
                         Case LoggingConfiguration.CanDataFilter.FILTER_0
                             aryReceiveFilter(5) = "0"
                         Case LoggingConfiguration.CanDataFilter.FILTER_1
@@ -193,10 +193,10 @@ Partial Public Class frmLoggingConfiguration
         ''''''DataFilter''''''''''''''''''''''''''''''''''''''''''
         For i = 0 To 7
             ' A count of zero leaves that filter's grid without rows.
-            If (_loggingConf.CANxDataFilterCount(CH2, i) <> 0) Then
-                For j = 0 To (_loggingConf.CANxDataFilterCount(CH2, i) - 1)
+            If (_loggingConf.CANxDataFilterCount(LoggingConfiguration.CanChannel.CH2, i) <> 0) Then
+                For j = 0 To (_loggingConf.CANxDataFilterCount(LoggingConfiguration.CanChannel.CH2, i) - 1)
 
-                    Select Case _loggingConf.CANxDataFilterconditional(CH2, i, j)
+                    Select Case _loggingConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, i, j)
                         Case LoggingConfiguration.conditionalexpression.MORE
                             aryDataFilter(0) = STR_MORE
                             ' Data 2 is only shown for UNDER and OVER; the other conditions show a
@@ -209,11 +209,11 @@ Partial Public Class frmLoggingConfiguration
                             aryDataFilter(0) = STR_UNDER
                             ' Data values are shown as decimal padded to 8 digits, e.g. 255
                             ' becomes "00000255".
-                            aryDataFilter(5) = String.Format("{0:D}", _loggingConf.CANxDataFilterData2(CH2, i, j))
+                            aryDataFilter(5) = String.Format("{0:D}", _loggingConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, i, j))
                             aryDataFilter(5) = aryDataFilter(5).ToString().PadLeft(8, Chr(ASCII_zero))
                         Case LoggingConfiguration.conditionalexpression.OVER
                             aryDataFilter(0) = STR_OVER
-                            aryDataFilter(5) = String.Format("{0:D}", _loggingConf.CANxDataFilterData2(CH2, i, j))
+                            aryDataFilter(5) = String.Format("{0:D}", _loggingConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, i, j))
                             aryDataFilter(5) = aryDataFilter(5).ToString().PadLeft(8, Chr(ASCII_zero))
                         Case LoggingConfiguration.conditionalexpression.EQUAL
                             aryDataFilter(0) = STR_EQUAL
@@ -223,19 +223,19 @@ Partial Public Class frmLoggingConfiguration
                             aryDataFilter(5) = " "
                     End Select
 
-                    aryDataFilter(1) = String.Format("{0:D}", _loggingConf.CANxDataFilterByte(CH2, i, j))
+                    aryDataFilter(1) = String.Format("{0:D}", _loggingConf.CANxDataFilterByte(LoggingConfiguration.CanChannel.CH2, i, j))
                     ' A width of 1 never adds a zero, since the formatted number always has at
                     ' least one digit, so byte and bit appear unpadded.
                     aryDataFilter(1) = aryDataFilter(1).ToString().PadLeft(1, Chr(ASCII_zero))
 
-                    aryDataFilter(2) = String.Format("{0:D}", _loggingConf.CANxDataFilterBit(CH2, i, j))
+                    aryDataFilter(2) = String.Format("{0:D}", _loggingConf.CANxDataFilterBit(LoggingConfiguration.CanChannel.CH2, i, j))
                     aryDataFilter(2) = aryDataFilter(2).ToString().PadLeft(1, Chr(ASCII_zero))
 
-                    aryDataFilter(3) = String.Format("{0:D}", _loggingConf.CANxDataFilterSize(CH2, i, j))
+                    aryDataFilter(3) = String.Format("{0:D}", _loggingConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, i, j))
                     ' Size is padded to two digits, e.g. 8 becomes "08".
                     aryDataFilter(3) = aryDataFilter(3).ToString().PadLeft(2, Chr(ASCII_zero))
 
-                    aryDataFilter(4) = String.Format("{0:D}", _loggingConf.CANxDataFilterData1(CH2, i, j))
+                    aryDataFilter(4) = String.Format("{0:D}", _loggingConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH2, i, j))
                     aryDataFilter(4) = aryDataFilter(4).ToString().PadLeft(8, Chr(ASCII_zero))
 
                     ' Data filter i goes to grid i + 1, which is the filter a receive filter row
@@ -286,19 +286,19 @@ Partial Public Class frmLoggingConfiguration
         Next
 
         ''''''''CANx Send''''''''''''''''''''''''
-        chkLoggingConfigurationCAN2SendEnable.Checked = Enable_DisableToBool(_loggingConf.CANxSendEnable(CH2))
-        txtLoggingConfigurationCAN2SendCycle.Text = PropertyValueToString(_loggingConf.CANxSendCycle(CH2))
+        chkLoggingConfigurationCAN2SendEnable.Checked = Enable_DisableToBool(_loggingConf.CANxSendEnable(LoggingConfiguration.CanChannel.CH2))
+        txtLoggingConfigurationCAN2SendCycle.Text = PropertyValueToString(_loggingConf.CANxSendCycle(LoggingConfiguration.CanChannel.CH2))
         For i = 0 To 7
-            If (_loggingConf.CANxSendItemEnable(CH2, i) <> LoggingConfiguration.En_Dis.NULL) Then
-                If (_loggingConf.CANxSendItemEnable(CH2, i) = LoggingConfiguration.En_Dis.ENABLE) Then
+            If (_loggingConf.CANxSendItemEnable(LoggingConfiguration.CanChannel.CH2, i) <> LoggingConfiguration.En_Dis.NULL) Then
+                If (_loggingConf.CANxSendItemEnable(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.En_Dis.ENABLE) Then
                     aryCanCHAx(0) = True
                 Else
                     aryCanCHAx(0) = False
                 End If
 
-                aryCanCHAx(2) = String.Format("{0:X}", _loggingConf.CANxSendCanID(CH2, i))
+                aryCanCHAx(2) = String.Format("{0:X}", _loggingConf.CANxSendCanID(LoggingConfiguration.CanChannel.CH2, i))
 
-                If (_loggingConf.CANxSendCanIDFormat(CH2, i) = LoggingConfiguration.CanIdFormat.STANDARD) Then
+                If (_loggingConf.CANxSendCanIDFormat(LoggingConfiguration.CanChannel.CH2, i) = LoggingConfiguration.CanIdFormat.STANDARD) Then
                     aryCanCHAx(1) = STR_STANDARD
                     aryCanCHAx(2) = aryCanCHAx(2).ToString().PadLeft(3, Chr(ASCII_zero))
                 Else
@@ -306,14 +306,14 @@ Partial Public Class frmLoggingConfiguration
                     aryCanCHAx(2) = aryCanCHAx(2).ToString().PadLeft(8, Chr(ASCII_zero))
                 End If
 
-                aryCanCHAx(3) = _loggingConf.CANxSendDLC(CH2, i).ToString()
+                aryCanCHAx(3) = _loggingConf.CANxSendDLC(LoggingConfiguration.CanChannel.CH2, i).ToString()
 
                 Dim strBuffer As String = ""
                 ' Each of the first DLC data bytes becomes two hex digits followed by a space, and
                 ' Trim drops the last space; e.g. DLC 3 with bytes 1, 171, 16 gives "01 AB 10".
                 ' DLC 0 leaves the cell empty.
-                For j = 0 To _loggingConf.CANxSendDLC(CH2, i) - 1
-                    strBuffer = strBuffer + String.Format("{0:X2}", _loggingConf.CANxSendData(CH2, i, j)) + " "
+                For j = 0 To _loggingConf.CANxSendDLC(LoggingConfiguration.CanChannel.CH2, i) - 1
+                    strBuffer = strBuffer + String.Format("{0:X2}", _loggingConf.CANxSendData(LoggingConfiguration.CanChannel.CH2, i, j)) + " "
                 Next
                 aryCanCHAx(4) = strBuffer.Trim()
 

@@ -323,13 +323,13 @@ Partial Public Class frmLoggingConfiguration
         Dim msg As String = ""
 
         Try
-            _tempConf(LoggingConfiguration.CANLine.CAN1) = BoolToEnable_Disable(chkLoggingConfigurationCAN1LoggingEnable.Checked)
+            _tempConf(LoggingConfiguration.CanChannel.CH1) = BoolToEnable_Disable(chkLoggingConfigurationCAN1LoggingEnable.Checked)
             ' SelectedIndex is stored as is, so the order of the combo box items defines the saved
             ' values, and reordering the items changes what is saved. With no selection the stored
             ' value is -1.
-            _tempConf.CANxBaudrate(LoggingConfiguration.CANLine.CAN1) = cmbLoggingConfigurationCAN1LoggingBaud.SelectedIndex
-            _tempConf.CANxSamplepoint(LoggingConfiguration.CANLine.CAN1) = cmbLoggingConfigurationCAN1LoggingSamplePoint.SelectedIndex
-            _tempConf.CANxReceiveACK(LoggingConfiguration.CANLine.CAN1) = cmbLoggingConfigurationCAN1LoggingReceiveACK.SelectedIndex
+            _tempConf.CANxBaudrate(LoggingConfiguration.CanChannel.CH1) = cmbLoggingConfigurationCAN1LoggingBaud.SelectedIndex
+            _tempConf.CANxSamplepoint(LoggingConfiguration.CanChannel.CH1) = cmbLoggingConfigurationCAN1LoggingSamplePoint.SelectedIndex
+            _tempConf.CANxReceiveACK(LoggingConfiguration.CanChannel.CH1) = cmbLoggingConfigurationCAN1LoggingReceiveACK.SelectedIndex
         Catch ex As Exception
             ' Values written before the exception stay in _tempConf. The click handler then skips
             ' load, so they never reach _loggingConf.

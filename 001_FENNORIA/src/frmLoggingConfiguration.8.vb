@@ -22,12 +22,12 @@ Partial Public Class frmLoggingConfiguration
 
         Try
             ' 入力値をクラスに格納
-            _tempConf(AZConfig.CAN2) = BoolToEnable_Disable(chkLoggingConfigurationCAN2LoggingEnable.Checked)
+            _tempConf(LoggingConfiguration.CanChannel.CH2) = BoolToEnable_Disable(chkLoggingConfigurationCAN2LoggingEnable.Checked)
             ' The combo's SelectedIndex is cast straight to the enum, so the item order in each
             ' combo box must match the enum's member order.
-            _tempConf.CANxBaudrate(AZConfig.CAN2) = CType(cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex, LoggingConfiguration.CanBaud)
-            _tempConf.CANxSamplepoint(AZConfig.CAN2) = CType(cmbLoggingConfigurationCAN2LoggingSamplePoint.SelectedIndex, LoggingConfiguration.CanSample)
-            _tempConf.CANxReceiveACK(AZConfig.CAN2) = CType(cmbLoggingConfigurationCAN2LoggingReceiveACK.SelectedIndex, LoggingConfiguration.CanAck)
+            _tempConf.CANxBaudrate(LoggingConfiguration.CanChannel.CH2) = CType(cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex, LoggingConfiguration.CanBaud)
+            _tempConf.CANxSamplepoint(LoggingConfiguration.CanChannel.CH2) = CType(cmbLoggingConfigurationCAN2LoggingSamplePoint.SelectedIndex, LoggingConfiguration.CanSample)
+            _tempConf.CANxReceiveACK(LoggingConfiguration.CanChannel.CH2) = CType(cmbLoggingConfigurationCAN2LoggingReceiveACK.SelectedIndex, LoggingConfiguration.CanAck)
 
         Catch ex As Exception
             ' Any exception gets this one fixed text, and the exception itself is not kept.
@@ -54,7 +54,7 @@ Partial Public Class frmLoggingConfiguration
 
         Try
             ' 受信フィルタON/OFF
-            _tempConf.CANxReceiveFilterEnable(AZConfig.CAN2) = BoolToEnable_Disable(chkLoggingConfigurationCAN2ReceiveFilterEnable.Checked)
+            _tempConf.CANxReceiveFilterEnable(LoggingConfiguration.CanChannel.CH2) = BoolToEnable_Disable(chkLoggingConfigurationCAN2ReceiveFilterEnable.Checked)
 
             ' The grid row index is used directly as the filter slot index in _tempConf.
             For datarow As Integer = 0 To (dgvLoggingConfigurationCAN2ReceiveFilter.RowCount - 1)
@@ -89,17 +89,17 @@ Partial Public Class frmLoggingConfiguration
                 'Receive Mode
                 If (errReport.Length = 0) Then
                     ' フィルタ有効/無効
-                    _tempConf.CANxReceiveFilterItemEnable(AZConfig.CAN2, datarow) = BoolToEnable_Disable(flag)
+                    _tempConf.CANxReceiveFilterItemEnable(LoggingConfiguration.CanChannel.CH2, datarow) = BoolToEnable_Disable(flag)
                     ' 受信モード
                     Select Case receiveMode
                         ' There is no Case Else. Text that matches none of the three leaves this
                         ' slot's process value as it was.
                         Case STR_RECEIVE
-                            _tempConf.CANxReceiveFilterProcess(AZConfig.CAN2, datarow) = LoggingConfiguration.CanFilterReceive.RECEIVE
+                            _tempConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanFilterReceive.RECEIVE
                         Case STR_DISCARD
-                            _tempConf.CANxReceiveFilterProcess(AZConfig.CAN2, datarow) = LoggingConfiguration.CanFilterReceive.DISCARD
+                            _tempConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanFilterReceive.DISCARD
                         Case STR_RECEIVE_DATA
-                            _tempConf.CANxReceiveFilterProcess(AZConfig.CAN2, datarow) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA
+                            _tempConf.CANxReceiveFilterProcess(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA
                     End Select
                 End If
 
@@ -109,9 +109,9 @@ Partial Public Class frmLoggingConfiguration
                     If (dataIDFormat = STR_STANDARD) Then
                         ' Only the exact "Standard" text selects STANDARD. Any other text, or an
                         ' empty cell, is treated as EXTENDED.
-                        _tempConf.CANxReceiveFilterCanIDFormat(AZConfig.CAN2, datarow) = LoggingConfiguration.CanIdFormat.STANDARD
+                        _tempConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanIdFormat.STANDARD
                     Else
-                        _tempConf.CANxReceiveFilterCanIDFormat(AZConfig.CAN2, datarow) = LoggingConfiguration.CanIdFormat.EXTENDED
+                        _tempConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanIdFormat.EXTENDED
                     End If
                 End If
 
@@ -121,23 +121,23 @@ Partial Public Class frmLoggingConfiguration
                     ' hex, or has more than eight digits, throws and ends in the outer Catch's
                     ' generic message. Eight digits with the top bit set wrap negative: "FFFFFFFF"
                     ' -> -1.
-                    _tempConf.CANxReceiveFilterCanID(AZConfig.CAN2, datarow) = Convert.ToInt32(dataID, 16)
-                    _tempConf.CANxReceiveFilterCanIDMask(AZConfig.CAN2, datarow) = Convert.ToInt32(dataIDMask, 16)
+                    _tempConf.CANxReceiveFilterCanID(LoggingConfiguration.CanChannel.CH2, datarow) = Convert.ToInt32(dataID, 16)
+                    _tempConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.CanChannel.CH2, datarow) = Convert.ToInt32(dataIDMask, 16)
 
                     ' The format stored just above decides which range check applies, so the
                     ' format must be written before this point.
-                    If (_tempConf.CANxReceiveFilterCanIDFormat(AZConfig.CAN2, datarow) = LoggingConfiguration.CanIdFormat.STANDARD) Then
+                    If (_tempConf.CANxReceiveFilterCanIDFormat(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanIdFormat.STANDARD) Then
                         ' Standard
-                        If Not isStdCanId(_tempConf.CANxReceiveFilterCanID(AZConfig.CAN2, datarow)) Then
+                        If Not isStdCanId(_tempConf.CANxReceiveFilterCanID(LoggingConfiguration.CanChannel.CH2, datarow)) Then
                             errReport = "110:Logging Configuration Set Error.(CAN2 Receive Filter CAN ID)"
-                        ElseIf Not isStdCanId(_tempConf.CANxReceiveFilterCanIDMask(AZConfig.CAN2, datarow)) Then
+                        ElseIf Not isStdCanId(_tempConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.CanChannel.CH2, datarow)) Then
                             errReport = "110:Logging Configuration Set Error.(CAN2 Receive Filter CAN ID Mask)"
                         End If
                     Else
                         ' Extended
-                        If Not isExtCanId(_tempConf.CANxReceiveFilterCanID(AZConfig.CAN2, datarow)) Then
+                        If Not isExtCanId(_tempConf.CANxReceiveFilterCanID(LoggingConfiguration.CanChannel.CH2, datarow)) Then
                             errReport = "110:Logging Configuration Set Error.(CAN2 Receive Filter CAN ID)"
-                        ElseIf Not isExtCanId(_tempConf.CANxReceiveFilterCanIDMask(AZConfig.CAN2, datarow)) Then
+                        ElseIf Not isExtCanId(_tempConf.CANxReceiveFilterCanIDMask(LoggingConfiguration.CanChannel.CH2, datarow)) Then
                             errReport = "110:Logging Configuration Set Error.(CAN2 Receive Filter CAN ID Mask)"
                         End If
                     End If
@@ -153,29 +153,29 @@ Partial Public Class frmLoggingConfiguration
                             ' Only the texts "0" to "7" map to a filter. Anything else becomes
                             ' NULL and is then judged by isDataFilterNum.
                             Case "0"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_0
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_0
                             Case "1"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_1
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_1
                             Case "2"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_2
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_2
                             Case "3"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_3
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_3
                             Case "4"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_4
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_4
                             Case "5"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_5
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_5
                             Case "6"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_6
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_6
                             Case "7"
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_7
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.FILTER_7
                             Case Else
-                                _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.NULL
+                                _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.NULL
                         End Select
-                        If Not isDataFilterNum(_tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow)) Then
+                        If Not isDataFilterNum(_tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow)) Then
                             errReport = "110:Logging Configuration Set Error.(CAN2 Receive Filter DataFilter)"
                         End If
                     Else
-                        _tempConf.CANxReceiveFilterCanDataFilter(AZConfig.CAN2, datarow) = LoggingConfiguration.CanDataFilter.NULL
+                        _tempConf.CANxReceiveFilterCanDataFilter(LoggingConfiguration.CanChannel.CH2, datarow) = LoggingConfiguration.CanDataFilter.NULL
                     End If
                 End If
 
@@ -185,25 +185,25 @@ Partial Public Class frmLoggingConfiguration
                 End If
             Next
 
-            ' Exactly eight tables, indexed 0 to 7. Each index must equal one of AZConfig.FILTER1
-            ' to FILTER8, or that table gets a count of 0 and is skipped.
+            ' Exactly eight tables, indexed 0 to 7. Each index must equal one of CanDataFilter.FILTER_0
+            ' to FILTER_7, or that table gets a count of 0 and is skipped.
             For datablocknum As Integer = 0 To 7
                 Select Case datablocknum
-                    Case AZConfig.FILTER1
+                    Case LoggingConfiguration.CanDataFilter.FILTER_0
                         count = dgvLoggingConfigurationCAN2dataFilter01.RowCount
-                    Case AZConfig.FILTER2
+                    Case LoggingConfiguration.CanDataFilter.FILTER_1
                         count = dgvLoggingConfigurationCAN2dataFilter02.RowCount
-                    Case AZConfig.FILTER3
+                    Case LoggingConfiguration.CanDataFilter.FILTER_2
                         count = dgvLoggingConfigurationCAN2dataFilter03.RowCount
-                    Case AZConfig.FILTER4
+                    Case LoggingConfiguration.CanDataFilter.FILTER_3
                         count = dgvLoggingConfigurationCAN2dataFilter04.RowCount
-                    Case AZConfig.FILTER5
+                    Case LoggingConfiguration.CanDataFilter.FILTER_4
                         count = dgvLoggingConfigurationCAN2dataFilter05.RowCount
-                    Case AZConfig.FILTER6
+                    Case LoggingConfiguration.CanDataFilter.FILTER_5
                         count = dgvLoggingConfigurationCAN2dataFilter06.RowCount
-                    Case AZConfig.FILTER7
+                    Case LoggingConfiguration.CanDataFilter.FILTER_6
                         count = dgvLoggingConfigurationCAN2dataFilter07.RowCount
-                    Case AZConfig.FILTER8
+                    Case LoggingConfiguration.CanDataFilter.FILTER_7
                         count = dgvLoggingConfigurationCAN2dataFilter08.RowCount
                     Case Else
                         count = 0
@@ -212,61 +212,61 @@ Partial Public Class frmLoggingConfiguration
                 ' A table with no rows, or more than DATAFILTER_Max rows, is skipped completely,
                 ' and its stored count keeps its earlier value. The count is stored before the
                 ' rows are validated.
-                If (1 <= count) AndAlso (count <= AZConfig.DATAFILTER_Max) Then
-                    _tempConf.CANxDataFilterCount(AZConfig.CAN2, datablocknum) = count
+                If (1 <= count) AndAlso (count <= LoggingConfiguration.RECEIVEDATA_FILTER_PAGE_MAX) Then
+                    _tempConf.CANxDataFilterCount(LoggingConfiguration.CanChannel.CH2, datablocknum) = count
 
                     For datarow As Integer = 0 To (count - 1)
                         Select Case datablocknum
-                            Case AZConfig.FILTER1
+                            Case LoggingConfiguration.CanDataFilter.FILTER_0
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter01.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER2
+                            Case LoggingConfiguration.CanDataFilter.FILTER_1
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter02.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER3
+                            Case LoggingConfiguration.CanDataFilter.FILTER_2
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter03.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER4
+                            Case LoggingConfiguration.CanDataFilter.FILTER_3
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter04.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER5
+                            Case LoggingConfiguration.CanDataFilter.FILTER_4
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter05.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER6
+                            Case LoggingConfiguration.CanDataFilter.FILTER_5
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter06.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER7
+                            Case LoggingConfiguration.CanDataFilter.FILTER_6
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(2).Value)         ' BitPosition
                                 dataSize = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(3).Value)        ' Bitsize
                                 firstdata = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(4).Value)       ' Data1
                                 seconddata = CStr(dgvLoggingConfigurationCAN2dataFilter07.Rows(datarow).Cells(5).Value)      ' Data2
-                            Case AZConfig.FILTER8
+                            Case LoggingConfiguration.CanDataFilter.FILTER_7
                                 select_conditional = CStr(dgvLoggingConfigurationCAN2dataFilter08.Rows(datarow).Cells(0).Value) ' conditional
                                 dataByte = CStr(dgvLoggingConfigurationCAN2dataFilter08.Rows(datarow).Cells(1).Value)        ' BytePosition
                                 dataBit = CStr(dgvLoggingConfigurationCAN2dataFilter08.Rows(datarow).Cells(2).Value)         ' BitPosition
@@ -344,17 +344,17 @@ Partial Public Class frmLoggingConfiguration
                             ' 条件式
                             Select Case select_conditional
                                 Case STR_MORE
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.MORE
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.MORE
                                 Case STR_LESS
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.LESS
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.LESS
                                 Case STR_UNDER
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.UNDER
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.UNDER
                                 Case STR_OVER
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.OVER
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.OVER
                                 Case STR_EQUAL
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.EQUAL
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.EQUAL
                                 Case STR_NOTEQUAL
-                                    _tempConf.CANxDataFilterconditional(AZConfig.CAN2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.NOTEQUAL
+                                    _tempConf.CANxDataFilterconditional(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = LoggingConfiguration.conditionalexpression.NOTEQUAL
                                 Case Else
                                     errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter conditional)"
                             End Select
@@ -364,32 +364,32 @@ Partial Public Class frmLoggingConfiguration
                         ' Catch, not by the field messages below.
                         If (errReport.Length = 0) Then
                             ' 定数
-                            _tempConf.CANxDataFilterByte(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt32(dataByte)
+                            _tempConf.CANxDataFilterByte(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt32(dataByte)
                             ' The parsed values are stored first and then read back for range
                             ' checks, so a rejected value still remains in _tempConf.
-                            _tempConf.CANxDataFilterBit(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt32(dataBit)
-                            _tempConf.CANxDataFilterSize(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt32(dataSize)
-                            _tempConf.CANxDataFilterData1(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt64(firstdata)
+                            _tempConf.CANxDataFilterBit(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt32(dataBit)
+                            _tempConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt32(dataSize)
+                            _tempConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt64(firstdata)
                             ' データ有効値チェック
-                            If Not isBytePosition(_tempConf.CANxDataFilterByte(AZConfig.CAN2, datablocknum, datarow)) Then
+                            If Not isBytePosition(_tempConf.CANxDataFilterByte(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                 errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter BytePosition)"
                             End If
                             If (errReport.Length = 0) Then
-                                If Not isBitPosition(_tempConf.CANxDataFilterBit(AZConfig.CAN2, datablocknum, datarow)) Then
+                                If Not isBitPosition(_tempConf.CANxDataFilterBit(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                     errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter BitPosition)"
                                 End If
                             End If
                             If (errReport.Length = 0) Then
                                 ' Size is checked against byte and bit position together, so it
                                 ' runs only after both have passed their own checks.
-                                If Not isBitSize(_tempConf.CANxDataFilterSize(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterByte(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterBit(AZConfig.CAN2, datablocknum, datarow)) Then
+                                If Not isBitSize(_tempConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterByte(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterBit(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                     errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Size)"
                                 End If
                             End If
                             If (errReport.Length = 0) Then
                                 ' The allowed range of Data1 depends on the bit size, so size must
                                 ' be validated first.
-                                If Not isDatarange(_tempConf.CANxDataFilterData1(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterSize(AZConfig.CAN2, datablocknum, datarow)) Then
+                                If Not isDatarange(_tempConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                     errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Data1)"
                                 End If
                             End If
@@ -400,26 +400,26 @@ Partial Public Class frmLoggingConfiguration
                                     Case STR_UNDER
                                         ' Data2 is parsed only for range conditions. For the
                                         ' others, the stored Data2 keeps its earlier value.
-                                        _tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt64(seconddata)
-                                        If Not isDatarange(_tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterSize(AZConfig.CAN2, datablocknum, datarow)) Then
+                                        _tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt64(seconddata)
+                                        If Not isDatarange(_tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                             errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Data2)"
                                         End If
                                         If (errReport.Length = 0) Then
                                             ' The failure text reports Data1 > Data2, so
                                             ' isData12cmp failing means the pair is in the wrong
                                             ' order.
-                                            If Not isData12cmp(_tempConf.CANxDataFilterData1(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow)) Then
+                                            If Not isData12cmp(_tempConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                                 errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Data1 > Data2)"
                                             End If
                                         End If
                                     Case STR_OVER
                                         ' Same Data2 handling as the inclusive range above.
-                                        _tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow) = Convert.ToInt64(seconddata)
-                                        If Not isDatarange(_tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterSize(AZConfig.CAN2, datablocknum, datarow)) Then
+                                        _tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow) = Convert.ToInt64(seconddata)
+                                        If Not isDatarange(_tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterSize(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                             errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Data2)"
                                         End If
                                         If (errReport.Length = 0) Then
-                                            If Not isData12cmp(_tempConf.CANxDataFilterData1(AZConfig.CAN2, datablocknum, datarow), _tempConf.CANxDataFilterData2(AZConfig.CAN2, datablocknum, datarow)) Then
+                                            If Not isData12cmp(_tempConf.CANxDataFilterData1(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow), _tempConf.CANxDataFilterData2(LoggingConfiguration.CanChannel.CH2, datablocknum, datarow)) Then
                                                 errReport = "110:Logging Configuration Set Error.(CAN2 Data Filter Data1 > Data2)"
                                             End If
                                         End If

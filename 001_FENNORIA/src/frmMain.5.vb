@@ -668,17 +668,17 @@ Partial Public Class frmMain
                 cmbOneshotSendChannel.BackColor = Color.Pink
                 Exit Try
             End If
-            If Me._loggingConf.get_CANxReceiveACK(intCH) <> ack_on Then
+            If Me._loggingConf.CANxReceiveACK(intCH) <> ack_on Then
                 cmbOneshotSendChannel.BackColor = Color.Pink
                 Exit Try
             End If
-            If Me._loggingConf.get_CANxSendEnable(intCH) <> ch_enable Then
+            If Me._loggingConf.CANxSendEnable(intCH) <> ch_enable Then
                 cmbOneshotSendChannel.BackColor = Color.White
                 Exit Try
             End If
             Dim intEnableLen As Integer = 0
             For intItem = 0 To 7 Step 1
-                If Me._loggingConf.get_CANxSendItemEnable(intCH, intItem) = ch_enable Then
+                If Me._loggingConf.CANxSendItemEnable(intCH, intItem) = ch_enable Then
                     intEnableLen += 1
                 End If
             Next

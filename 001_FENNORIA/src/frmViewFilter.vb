@@ -276,9 +276,9 @@ Public Class frmViewFilter
         For i As Integer = 0 To 3
             ' NULL marks an unused slot and gets no row, so a row's index can differ from the slot
             ' it came from.
-            If viewFilter.Item(i) <> ViewFilter.En_Dis.NULL Then
+            If viewFilter.ViewFilterItemEnable(i) <> ViewFilter.En_Dis.NULL Then
 
-                If viewFilter.Item(i) = ViewFilter.En_Dis.ENABLE Then
+                If viewFilter.ViewFilterItemEnable(i) = ViewFilter.En_Dis.ENABLE Then
                     cellItems(0) = True
                 Else
                     cellItems(0) = False
@@ -342,7 +342,7 @@ Public Class frmViewFilter
                 id = CStr(dgvViewFilter.Rows(i).Cells(3).Value)
                 Mask = CStr(dgvViewFilter.Rows(i).Cells(4).Value)
 
-                _tempFilter.Item(i) = BoolToEnable_Disable(En)
+                _tempFilter.ViewFilterItemEnable(i) = BoolToEnable_Disable(En)
                 ' Any text other than Ch1 is stored as CH2, and below, anything other than
                 ' Standard is stored as EXTENDED.
                 If ch = STR_CH1 Then

@@ -23,6 +23,9 @@ Module modGlobal
     Public Const FENNORIA_REGISTRY_CONFIG_FILENAME As String = "HKEY_CURRENT_USER\Software\VB and VBA Program Settings\FENNORIA\Configuration"
     Public Const FENNORIA_REGISTRY_TIMEOUT As String = "HKEY_CURRENT_USER\Software\VB and VBA Program Settings\FENNORIA\Timeout"
 
+    'Pad character "0" for the configuration grids
+    Public Const ASCII_zero As Integer = 48
+
     'MessageBox
     Public Const MSGBOX_TITLE As String = "FENNORIA"
     ''' <summary>
