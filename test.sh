@@ -4,6 +4,9 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build tests/FENNORIA.Tests/FENNORIA.Tests.vbproj -nologo -v q
 runner=$(ls -d "$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
-export MONO_IOMAP=all
+# The tests get their own home (Mono's registry, ~/.config) and temp folder.
+work=$(mktemp -d)
+trap 'rm -rf "$work"' EXIT
+export MONO_IOMAP=all HOME="$work" TMPDIR="$work"
 xvfb-run -a -s "-screen 0 1280x1024x24" \
     mono "$runner" tests/FENNORIA.Tests/bin/Debug/net48/FENNORIA.Tests.dll -parallel none -noshadow "$@"
