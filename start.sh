@@ -1,7 +1,24 @@
 #!/usr/bin/env bash
-# Builds what changed and starts FENNORIA under Mono on the current display ($DISPLAY).
+# Builds what changed and starts FENNORIA under Mono on the current display ($DISPLAY), with the
+# stand-in air unit (stubs/AirDevice) listening on 127.0.0.1 first; it stops when FENNORIA exits.
 set -euo pipefail
 cd "$(dirname "$0")"
+# The stand-in's settings, in one place; the environment overrides them. Point the program at it
+# with Logger > Connection Configuration: WLAN, IP 127.0.0.1, the port in hex (50000 = C350).
+export FENNORIA_AIR_PORT=${FENNORIA_AIR_PORT:-50000}
+export FENNORIA_AIR_DATA=${FENNORIA_AIR_DATA:-$HOME/fennoria-air}
+export FENNORIA_AIR_SERIAL=${FENNORIA_AIR_SERIAL:-A0000001}
+export FENNORIA_AIR_VERSION=${FENNORIA_AIR_VERSION:-15090210}
 dotnet build 001_FENNORIA/src/FENNORIA.vbproj -nologo -v q
+dotnet build stubs/AirDevice/AirDevice.csproj -nologo -v q
+mono stubs/AirDevice/bin/Debug/net48/AirDevice.exe &
+air=$!
+trap 'kill $air 2>/dev/null || true' EXIT
+# Wait until it listens (or has given up, e.g. on a port in use).
+for _ in $(seq 50); do
+    kill -0 $air 2>/dev/null || exit 1
+    (exec 3<>/dev/tcp/127.0.0.1/$FENNORIA_AIR_PORT) 2>/dev/null && break
+    sleep 0.1
+done
 export MONO_IOMAP=all
 mono 001_FENNORIA/src/bin/Debug/net48/FENNORIA.exe
