@@ -9,9 +9,14 @@ namespace AirDevice
     {
         public static int Main(string[] args)
         {
-            var settings = Settings.From(args);
-            var server = new AirDeviceServer(settings) { Log = Console.Out };
-            try { server.Start(); }
+            Settings settings;
+            AirDeviceServer server;
+            try
+            {
+                settings = Settings.From(args);
+                server = new AirDeviceServer(settings) { Log = Console.Out };
+                server.Start();
+            }
             catch (Exception ex) { Console.Error.WriteLine("AirDevice: " + ex.Message); return 1; }
             Console.WriteLine($"AirDevice: air stand-in on 127.0.0.1:{server.Port} (hex {server.Port:X}), data {settings.DataFolder}, serial {settings.Serial}, version {settings.Version}");
             Thread.Sleep(Timeout.Infinite);
