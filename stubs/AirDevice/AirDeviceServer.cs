@@ -19,7 +19,7 @@ namespace AirDevice
 
         public AirDeviceServer(Settings settings) { _settings = settings; }
 
-        /// <summary>Where to write one line per connection, command and fault; none when Nothing.</summary>
+        /// <summary>Where to write one line per connection, command and fault; none when null.</summary>
         public TextWriter Log { get; set; }
         public int Port { get; private set; }
 

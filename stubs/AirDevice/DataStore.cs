@@ -38,7 +38,7 @@ namespace AirDevice
             return name.Length > 0 && name != "." && name != ".." && name.IndexOfAny("\\/:*?\"<>|".ToCharArray()) < 0 && !name.Any(char.IsControl);
         }
 
-        /// <summary>The path of the file (or folder) by that name in the folder, or Nothing.</summary>
+        /// <summary>The path of the file (or folder) by that name in the folder, or null.</summary>
         public string Find(string folder, string name, bool isFolder = false)
         {
             if (!IsName(name) || !Directory.Exists(folder)) return null;
@@ -88,7 +88,7 @@ namespace AirDevice
             return list.Length == 0 ? "//" : list.Append('/').ToString();
         }
 
-        /// <summary>The path of "folder" or "folder\file", or Nothing.</summary>
+        /// <summary>The path of "folder" or "folder\file", or null.</summary>
         public string FindLog(string name)
         {
             string[] parts = name.Split('\\');

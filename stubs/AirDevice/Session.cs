@@ -157,7 +157,7 @@ namespace AirDevice
             }
         }
 
-        /// <summary>Reads "DAT" + length + payload; answers ERR and gives Nothing when it is not one.</summary>
+        /// <summary>Reads "DAT" + length + payload; answers ERR and gives null when it is not one.</summary>
         private byte[] Phase()
         {
             string code = Text(Read(3));
@@ -219,7 +219,7 @@ namespace AirDevice
             Write(Encoding.Default.GetBytes(error == null ? text + "[C]" : error + "%"));
         }
 
-        /// <summary>Reads one echoed line up to CR; Nothing when a reset char came instead.</summary>
+        /// <summary>Reads one echoed line up to CR; null when a reset char came instead.</summary>
         private string Line()
         {
             var line = new StringBuilder();
@@ -265,7 +265,7 @@ namespace AirDevice
             return null;
         }
 
-        /// <summary>Exactly size bytes, or Nothing when fewer come (3 s of silence) or more follow.</summary>
+        /// <summary>Exactly size bytes, or null when fewer come (3 s of silence) or more follow.</summary>
         private byte[] ReadFile(long size)
         {
             if (size > 0x4000000) { Drain(); return null; }
