@@ -1,0 +1,174 @@
+Imports FENNORIA.Tests.LogJobTests
+
+''' <summary>
+''' Monitoring, one-shot send and the log files on the air unit, through the main window's own code
+''' against the stand-in device.
+''' </summary>
+Public Class LogDeviceJobTests
+
+    ''' <summary>A main window connected to dev, its CAN1 logging with ACK (so it can send), nothing else.</summary>
+    Private Shared Function Connected(dev As StandInDevice) As frmMain
+        dev.SetConnectionSettings()
+        Dim main As New frmMain
+        main.Show()
+        Invoke(main, "execConnectClick")
+        Assert.True(main.mnuDisconnect.Enabled)
+        ' Other tests' settings (default.lss) give way to the defaults.
+        Invoke(main, "loadLoggingConfDefault")
+        Dim conf As LoggingConfiguration = Configuration(main)
+        conf.CANxEnable(0) = LoggingConfiguration.En_Dis.ENABLE
+        conf.CANxReceiveACK(0) = LoggingConfiguration.CanAck.ACK_ON
+        Return main
+    End Function
+
+    Private Shared Function Configuration(main As frmMain) As LoggingConfiguration
+        Return CType(main.GetType().GetField("_loggingConf", Members).GetValue(main), LoggingConfiguration)
+    End Function
+
+    Private Shared Sub Tick(main As frmMain)
+        Invoke(main, "tmrLogging_Tick", Nothing, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub LoggerStartShowsTheCyclicFramesAndStopKeepsTheWindow()
+        Using dev As New StandInDevice, main As frmMain = Connected(dev)
+            Dim conf As LoggingConfiguration = Configuration(main)
+            conf.CANxSendEnable(0) = LoggingConfiguration.En_Dis.ENABLE
+            conf.CANxSendCycle(0) = 50
+            conf.CANxSendItemEnable(0, 0) = LoggingConfiguration.En_Dis.ENABLE
+            conf.CANxSendCanID(0, 0) = &H123
+            conf.CANxSendDLC(0, 0) = 2
+            conf.CANxSendData(0, 0, 0) = &HA5
+            conf.CANxSendData(0, 0, 1) = &H5A
+
+            Invoke(main, "btnLoggingStart_Click", Nothing, EventArgs.Empty)
+            Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
+            Assert.Equal("Monitoring", view.Text)
+            Assert.True(main.tmrLogging.Enabled)
+            Threading.Thread.Sleep(230)
+            Tick(main)
+            Assert.InRange(view.LogLineCount, 4, 6)
+
+            Invoke(main, "mnuLoggingStop_Click", Nothing, EventArgs.Empty)
+            Tick(main)
+            Assert.False(main.tmrLogging.Enabled)
+            Assert.True(main.mnuLoggingStart.Enabled)
+            Assert.Equal("0000000000050000,1,S,00000123,T,02,A5,5A,  ,  ,  ,  ,  ,  , ", view.getLogData(0))
+            Assert.Equal("0000000000100000,1,S,00000123,T,02,A5,5A,  ,  ,  ,  ,  ,  , ", view.getLogData(1))
+            ' The device keeps the session as a log file.
+            Assert.Single(Directory.GetFiles(Path.Combine(dev.DataFolder, "log"), "*.CSV", SearchOption.AllDirectories))
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OneshotSendShowsTheFrameAndKeepsItsValues()
+        Using dev As New StandInDevice
+            Using main As frmMain = Connected(dev)
+                main.cmbOneshotSendChannel.SelectedIndex = 0
+                main.cmbOneshotSendIDFormat.SelectedIndex = 1
+                main.txtOneshotSendID.Text = "1ABCDEF0"
+                main.txtOneshotSendData.Text = "01 2 FF"
+                Assert.False(main.btnOneshotSend.Enabled)
+                Invoke(main, "mnuLoggingStart_Click", Nothing, EventArgs.Empty)
+                Assert.True(main.btnOneshotSend.Enabled)
+                Invoke(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
+                Tick(main)
+                Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
+                Assert.Equal(1, view.LogLineCount)
+
+                ' An ID past the standard range, or nine data bytes, is marked and not sent.
+                main.cmbOneshotSendIDFormat.SelectedIndex = 0
+                Assert.Equal(Drawing.Color.Pink, main.txtOneshotSendID.BackColor)
+                Assert.False(main.btnOneshotSend.Enabled)
+                main.txtOneshotSendID.Text = "7FF"
+                Assert.True(main.btnOneshotSend.Enabled)
+                main.txtOneshotSendData.Text = "1 2 3 4 5 6 7 8 9"
+                Assert.Equal(Drawing.Color.Pink, main.txtOneshotSendData.BackColor)
+                Assert.False(main.btnOneshotSend.Enabled)
+                Invoke(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
+                Invoke(main, "stopLogging")
+                Tick(main)
+                Assert.Equal({"1,X,1ABCDEF0,T,03,01,02,FF,  ,  ,  ,  ,  , "}, Rows(view).Select(Function(r) r.Substring(17)))
+                main.Close()
+            End Using
+            ' The next start shows the values again.
+            Using main As New frmMain
+                main.Show()
+                Assert.Equal({"Ch1", "Standard", "7FF", "1 2 3 4 5 6 7 8 9"},
+                             {main.cmbOneshotSendChannel.Text, main.cmbOneshotSendIDFormat.Text, main.txtOneshotSendID.Text, main.txtOneshotSendData.Text})
+                main.Close()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Puts a log file on dev as a monitoring session leaves it.</summary>
+    Private Shared Sub PutLog(dev As StandInDevice, folder As String, file As String)
+        Dim dir As String = Path.Combine(dev.DataFolder, "log", folder)
+        Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(Path.Combine(dir, file), LogText)
+    End Sub
+
+    <Fact>
+    Public Sub OpenFromAirShowsTheChosenFile()
+        Using dev As New StandInDevice, main As frmMain = Connected(dev)
+            PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
+            PutLog(dev, "LOG_20240116_090000", "20240116_090001.CSV")
+            Dim tree As TreeView = Nothing
+            WithModal(Sub() Invoke(main, "mnuOpenLogFileFromAir_Click", Nothing, EventArgs.Empty),
+                      handle:=Sub(f)
+                                  tree = CType(f, frmOpenLogFile).tvOpenLogFileOne
+                                  Dim file As TreeNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(p) p.Nodes.Cast(Of TreeNode)) _
+                                      .Single(Function(n) n.Text = "LOG_20240116_090000").Nodes(0)
+                                  tree.SelectedNode = file
+                                  Invoke(f, "execOpenLogFile")
+                              End Sub)
+            Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
+            Assert.Equal("LOG_20240116_090000\20240116_090001.CSV", view.Text)
+            Assert.Equal(LogText.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Skip(4), Rows(view))
+            Assert.StartsWith("2024/1/15 10:30:00" & vbCrLf & "CAN1,500Kbps,85%", view.Configration)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UploadFromAirSavesTheFileAsTheLogReadsIt()
+        Using dev As New StandInDevice, main As frmMain = Connected(dev)
+            PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
+            Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(folder)
+            Assert.Equal("", Invoke(main, "uploadLogFile", "LOG_20240115_103000\20240115_103001.CSV", folder))
+            Assert.Equal(LogText, IO.File.ReadAllText(Path.Combine(folder, "20240115_103001.CSV")))
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PurgeRemovesTheCheckedFileAndPurgeAllTheRest()
+        Using dev As New StandInDevice, main As frmMain = Connected(dev)
+            PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
+            PutLog(dev, "LOG_20240115_103000", "20240115_103502.CSV")
+            PutLog(dev, "LOG_20240116_090000", "20240116_090001.CSV")
+            Dim left As New List(Of String)
+            WithModal(Sub() Invoke(main, "mnuPurgeLogFileOneFile_Click", Nothing, EventArgs.Empty),
+                      handle:=Sub(f)
+                                  Dim tree As TreeView = CType(f, frmPurgeLogFile).tvPurgeLogFile
+                                  tree.Nodes(0).Nodes(0).Nodes(1).Checked = True
+                                  tree.Nodes(0).Nodes(1).Checked = True
+                                  Invoke(f, "execPurgeLogFile")
+                                  ' The dialog stays open with the list read again.
+                                  For Each folder As TreeNode In tree.Nodes(0).Nodes
+                                      left.AddRange(folder.Nodes.Cast(Of TreeNode).Select(Function(n) folder.Text & "\" & n.Text))
+                                  Next
+                                  CType(f, frmPurgeLogFile).btnPurgeLogFileCancel.PerformClick()
+                              End Sub)
+            Assert.Equal({"LOG_20240115_103000\20240115_103001.CSV"}, left)
+
+            Assert.Equal({"Do you really want to purge all log files ?"},
+                         WithModal(Sub() Invoke(main, "mnuPurgeAllLogFileAllFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes))
+            Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(dev.DataFolder, "log")))
+            main.Close()
+        End Using
+    End Sub
+
+End Class
