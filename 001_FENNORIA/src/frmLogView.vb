@@ -786,8 +786,8 @@ Public Class frmLogView
             intLoopMax = 0
             intLoopDirection = -1
 
-            ' A start beyond the count is moved to the last row.
-            If intStart > _intStrLogCount Then
+            ' A start at or beyond the count is moved to the last row.
+            If intStart >= _intStrLogCount Then
                 intStart = _intStrLogCount - 1
             End If
         End If
@@ -837,7 +837,7 @@ Public Class frmLogView
             intLoopMax = 0
             intLoopDirection = -1
 
-            If intStart > _intStrLogCountWithViewFilter Then
+            If intStart >= _intStrLogCountWithViewFilter Then
                 intStart = _intStrLogCountWithViewFilter - 1
             End If
         End If
@@ -882,7 +882,7 @@ Public Class frmLogView
             intLoopMax = 0
             intLoopDirection = -1
 
-            If intStart > _intLogCount Then
+            If intStart >= _intLogCount Then
                 intStart = _intLogCount - 1
             End If
         End If
@@ -927,7 +927,7 @@ Public Class frmLogView
             intLoopMax = 0
             intLoopDirection = -1
 
-            If intStart > _intLogCountWithViewFilter Then
+            If intStart >= _intLogCountWithViewFilter Then
                 intStart = _intLogCountWithViewFilter - 1
             End If
         End If
