@@ -132,13 +132,29 @@ Public Class LogDeviceJobTests
     End Sub
 
     <Fact>
-    Public Sub UploadFromAirSavesTheFileAsTheLogReadsIt()
+    Public Sub UploadFromAirSavesTheChosenFilesIntoTheChosenFolder()
         Using dev As New StandInDevice, main As frmMain = Connected(dev)
             PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
+            PutLog(dev, "LOG_20240115_103000", "20240115_103502.CSV")
             Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
             Directory.CreateDirectory(folder)
-            Assert.Equal("", Invoke(main, "uploadLogFile", "LOG_20240115_103000\20240115_103001.CSV", folder))
-            Assert.Equal(LogText, IO.File.ReadAllText(Path.Combine(folder, "20240115_103001.CSV")))
+            IO.File.WriteAllText(Path.Combine(folder, "20240115_103001.CSV"), "old")
+            FENNORIA_Shared.setDefaultDir(folder)
+            ' Both files of the folder; the folder dialog is accepted as it opens (on the last folder used).
+            Dim asked As List(Of String) = WithModal(
+                Sub() Invoke(main, "mnuUploadLogFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes,
+                Sub(f)
+                    If TypeOf f Is frmOpenLogFile Then
+                        Dim tree As TreeView = CType(f, frmOpenLogFile).tvOpenLogFileOne
+                        tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(0)
+                        Invoke(f, "execOpenLogFile")
+                    Else
+                        f.DialogResult = DialogResult.OK
+                    End If
+                End Sub)
+            Assert.Equal({"File Exist." & vbNewLine & "Overwrite?"}, asked)
+            Dim rows As String() = LogText.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal(rows.Concat(rows.Skip(4)), IO.File.ReadAllLines(Path.Combine(folder, "20240115_103001.CSV")))
             main.Close()
         End Using
     End Sub
