@@ -947,9 +947,9 @@ Public Class CommAir
 
         Select Case _interface
             Case AZ992Interface.USB
-                ' On USB, intSizeToReceive is ignored and 0 is passed, so the read returns
-                ' whatever the driver delivers. Callers must handle extra bytes.
-                funcintReturn = _commUsb.USB_ReceiveDataB(bytData, 0UI, intRealSize)
+                ' On USB the requested count is passed on as on WLAN; 0 returns whatever the
+                ' driver has received.
+                funcintReturn = _commUsb.USB_ReceiveDataB(bytData, CUInt(intSizeToReceive), intRealSize)
                 If funcintReturn <> 0 Then
                     strReturn = "207:Data Receive Fail."
                 End If

@@ -203,6 +203,7 @@ Public Class frmLoadConfigurationFile
 
             ' Initialize byte counter.
             nI = CInt(nFileLen) - abCheckSum.Length
+            sbQueryText.Append(System.Text.Encoding.Default.GetString(abCheckSum))
 
             ' Receive data, length, and append to string builder object.
             Do While nI > 0

@@ -570,6 +570,7 @@ Partial Public Class frmMain
                     ' asks for at most one buffer per call and stops at the first receive error,
                     ' which leaves a partial file for the caller to delete.
                     intLength = CInt(intLogLength) - decodeByte.Length
+                    fs.Write(decodeByte, 0, decodeByte.Length)
                     Do While intLength > 0
                         ' intReadLen can be smaller than requested, and only that many bytes are
                         ' written and counted.

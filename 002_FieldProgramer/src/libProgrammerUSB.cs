@@ -39,9 +39,10 @@ namespace FieldProgramer
         public uint StartRecieveDataThread()
         {
             Thread thread = null;
-            // The thread is not kept, so it cannot be joined or stopped from here; the method
-            // always returns 0.
+            // The thread is kept so CloseDevice can stop and join it; the method always returns 0.
             thread = new Thread(RecieveDataThread);
+            thread.IsBackground = true;
+            recvThread = thread;
             thread.Start();
             return 0u;
         }
