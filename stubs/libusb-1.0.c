@@ -6,8 +6,9 @@
  * the libusb functions libProgrammerUSB calls, with libusb's types and error codes. The one
  * device it lists looks like a programmer to libProgrammerUSB (vendor 0x1209, product 0x0001,
  * one interface with bulk IN 0x81 and bulk OUT 0x02). Claiming that interface connects to the
- * stand-in device over TCP at 127.0.0.1, port $FENNORIA_AIR_PORT; bulk OUT bytes go to it,
- * bulk IN bytes come from it, each transfer within its timeout (0 = no limit).
+ * stand-in device over TCP at 127.0.0.1, port $FENNORIA_AIR_PORT (50000 when unset, as the
+ * stand-in device); bulk OUT bytes go to it, bulk IN bytes come from it, each transfer within
+ * its timeout (0 = no limit).
  */
 #include <errno.h>
 #include <netinet/in.h>
@@ -206,7 +207,9 @@ API int libusb_claim_interface(libusb_device_handle *h, int interface_number)
 	if (h->sock >= 0)
 		return LIBUSB_SUCCESS;
 	const char *port = getenv("FENNORIA_AIR_PORT");
-	if (!port || atoi(port) <= 0 || atoi(port) > 65535)
+	if (!port || !*port)
+		port = "50000"; /* the stand-in device's default */
+	if (atoi(port) <= 0 || atoi(port) > 65535)
 		return LIBUSB_ERROR_NO_DEVICE;
 	struct sockaddr_in sa = { .sin_family = AF_INET, .sin_port = htons((uint16_t)atoi(port)) };
 	inet_pton(AF_INET, "127.0.0.1", &sa.sin_addr);
