@@ -663,6 +663,7 @@ Partial Class frmMain
         Me.txtOneshotSendID.MaxLength = 8
         Me.txtOneshotSendID.Name = "txtOneshotSendID"
         Me.txtOneshotSendID.Size = New System.Drawing.Size(100, 23)
+        Me.txtOneshotSendID.TextBox.MinimumSize = Me.txtOneshotSendID.Size
         '
         'lblOneshotSendData
         '
@@ -678,6 +679,7 @@ Partial Class frmMain
         Me.txtOneshotSendData.Margin = New System.Windows.Forms.Padding(0, 3, 10, 3)
         Me.txtOneshotSendData.Name = "txtOneshotSendData"
         Me.txtOneshotSendData.Size = New System.Drawing.Size(200, 23)
+        Me.txtOneshotSendData.TextBox.MinimumSize = Me.txtOneshotSendData.Size
         '
         'btnOneshotSend
         '
