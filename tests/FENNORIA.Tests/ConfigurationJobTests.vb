@@ -1,0 +1,240 @@
+Imports System.Reflection
+
+''' <summary>
+''' The jobs of connection settings, logging configuration, configuration files and scenario files,
+''' run through the main window's own menu methods. Modal windows they open are driven from a
+''' timer (see OnWindow).
+''' </summary>
+Public Class ConfigurationJobTests
+    Implements IDisposable
+
+    Private ReadOnly _timers As New List(Of Timer)
+    Private ReadOnly _messages As New List(Of String)
+
+    ''' <summary>Runs act on the first shown window that match accepts, once, from a timer.</summary>
+    Private Sub OnWindow(match As Func(Of Form, Boolean), act As Action(Of Form))
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso match(f) Then
+                        t.Stop()
+                        act(f)
+                        Return
+                    End If
+                Next
+            End Sub
+        _timers.Add(t)
+        t.Start()
+    End Sub
+
+    Private Sub OnDialog(Of T As Form)(act As Action(Of T))
+        OnWindow(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
+    End Sub
+
+    ''' <summary>Answers the next message box and keeps its text in _messages.</summary>
+    Private Sub OnMessageBox(Optional answer As DialogResult = DialogResult.OK)
+        OnWindow(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f)
+                     _messages.Add(CStr(GetField(f, "msgbox_text")))
+                     f.DialogResult = answer
+                 End Sub)
+    End Sub
+
+    ''' <summary>Picks path in the file dialog dlg when it is shown, as a user typing it and pressing Open/Save.</summary>
+    Private Sub OnFileDialog(dlg As FileDialog, path As String)
+        OnWindow(Function(f) f Is GetField(dlg, "form"),
+                 Sub(f)
+                     CType(GetField(dlg, "fileNameComboBox"), ComboBox).Text = path
+                     CType(GetField(dlg, "openSaveButton"), Button).PerformClick()
+                 End Sub)
+    End Sub
+
+    Private Shared Function GetField(target As Object, name As String) As Object
+        Dim t As Type = target.GetType()
+        Do
+            Dim fi As FieldInfo = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If fi IsNot Nothing Then Return fi.GetValue(target)
+            t = t.BaseType
+        Loop
+    End Function
+
+    Private Shared Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
+    End Function
+
+    Private Shared Function Conf(main As frmMain) As LoggingConfiguration
+        Return CType(GetField(main, "_loggingConf"), LoggingConfiguration)
+    End Function
+
+    Private Shared Function NewMain() As frmMain
+        Dim main As New frmMain
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each t As Timer In _timers
+            t.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>A configuration that uses every kind of item the text holds.</summary>
+    Private Shared Sub FillRich(c As LoggingConfiguration)
+        c.CANxEnable(1) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxBaudrate(1) = LoggingConfiguration.CanBaud.BAUD250K
+        c.CANxSamplepoint(0) = LoggingConfiguration.CanSample.SAMPLE70PERCENT
+        c.CANxReceiveACK(1) = LoggingConfiguration.CanAck.ACK_ON
+        c.CANxReceiveFilterEnable(1) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxReceiveFilterItemEnable(1, 0) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxReceiveFilterProcess(1, 0) = LoggingConfiguration.CanFilterReceive.RECEIVE_DATA
+        c.CANxReceiveFilterCanIDFormat(1, 0) = LoggingConfiguration.CanIdFormat.EXTENDED
+        c.CANxReceiveFilterCanID(1, 0) = &H1ABCDEF
+        c.CANxReceiveFilterCanIDMask(1, 0) = &H1FFFFFFF
+        c.CANxReceiveFilterCanDataFilter(1, 0) = LoggingConfiguration.CanDataFilter.FILTER_2
+        c.CANxReceiveFilterItemEnable(1, 1) = LoggingConfiguration.En_Dis.DISABLE
+        c.CANxReceiveFilterCanID(1, 1) = &H12
+        c.CANxReceiveFilterCanIDMask(1, 1) = &H7F0
+        c.CANxDataFilterCount(1, 2) = 2
+        c.CANxDataFilterconditional(1, 2, 0) = LoggingConfiguration.conditionalexpression.UNDER
+        c.CANxDataFilterByte(1, 2, 0) = 1
+        c.CANxDataFilterBit(1, 2, 0) = 7
+        c.CANxDataFilterSize(1, 2, 0) = 16
+        c.CANxDataFilterData1(1, 2, 0) = 100
+        c.CANxDataFilterData2(1, 2, 0) = 60000
+        c.CANxDataFilterconditional(1, 2, 1) = LoggingConfiguration.conditionalexpression.NOTEQUAL
+        c.CANxDataFilterByte(1, 2, 1) = 7
+        c.CANxDataFilterBit(1, 2, 1) = 0
+        c.CANxDataFilterSize(1, 2, 1) = 1
+        c.CANxDataFilterData1(1, 2, 1) = 1
+        c.CANxSendEnable(0) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxSendCycle(0) = 20
+        c.CANxSendCycle(1) = 5000
+        c.CANxSendItemEnable(0, 0) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxSendCanIDFormat(0, 0) = LoggingConfiguration.CanIdFormat.EXTENDED
+        c.CANxSendCanID(0, 0) = &H18FF0001
+        c.CANxSendDLC(0, 0) = 3
+        c.CANxSendData(0, 0, 0) = &HA
+        c.CANxSendData(0, 0, 2) = &HFF
+        c.StartEndTrigger = LoggingConfiguration.S_E_Trigger.TRG_LEVEL
+        c.StartCondition = LoggingConfiguration.S_Condition.CAN_RECEIVE
+        c.StartConditionCanChannel = LoggingConfiguration.CanChannel.CH2
+        c.StartConditionCanID = &H7FF
+        c.EndCondition = LoggingConfiguration.E_Condition.TIME
+        c.EndConditionTime = 3600
+        c.StartBefore = 5
+        c.NoiseFilter = 200
+        c.CycleSampling = 3
+        c.TriggerOut = LoggingConfiguration.TrigOut.ACC_IN
+        c.SleepEnable = LoggingConfiguration.En_Dis.ENABLE
+        c.SleepTime = 600
+        c.LogfileSplit = LoggingConfiguration.Logfile_Split.SIZE_2M
+        c.LogfileSaveMode = LoggingConfiguration.Logfile_SaveMode.APPEND
+    End Sub
+
+    <Fact>
+    Public Sub LoggingConfigurationSetIsKeptAndShownAgainCancelAndSetErrorsChangeNothing()
+        Using main As frmMain = NewMain()
+            SetLabel(main, "A.LSS")
+            OnDialog(Of frmLoggingConfiguration)(
+                Sub(dlg)
+                    dlg.chkLoggingConfigurationCAN2LoggingEnable.Checked = True
+                    dlg.cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex = 3
+                    dlg.txtLoggingConfigurationCAN2SendCycle.Text = "250"
+                    CallPrivate(dlg, "btnLoggingConfigurationCAN2SendAdd_Click", Nothing, EventArgs.Empty)
+                    Dim row As DataGridViewRow = dlg.dgvLoggingConfigurationCAN2Send.Rows(0)
+                    row.Cells(2).Value = "7FF"
+                    row.Cells(3).Value = "2"
+                    row.Cells(4).Value = "AB 1"
+                    dlg.radLoggingConfigurationLoggingEndTime.Checked = True
+                    dlg.txtLoggingConfigurationLoggingEndTimeElapsed.Text = "90"
+                    CallPrivate(dlg, "btnLoggingConfigurationSet_Click", Nothing, EventArgs.Empty)
+                End Sub)
+            CallPrivate(main, "execLoggingConfiguration")
+
+            Dim c As LoggingConfiguration = Conf(main)
+            Dim setText As String = c.getLoggingConfigurationString()
+            Assert.Equal(LoggingConfiguration.En_Dis.ENABLE, c.CANxEnable(1))
+            Assert.Equal(LoggingConfiguration.CanBaud.BAUD1000K, c.CANxBaudrate(1))
+            Assert.Equal(250, c.CANxSendCycle(1))
+            Assert.Equal(&H7FF, c.CANxSendCanID(1, 0))
+            Assert.Equal(2, c.CANxSendDLC(1, 0))
+            Assert.Equal(CByte(&H1), c.CANxSendData(1, 0, 1))
+            Assert.Equal(LoggingConfiguration.E_Condition.TIME, c.EndCondition)
+            Assert.Equal(90, c.EndConditionTime)
+            Assert.Contains("Configuration File : *A.LSS", main.lblLoggerFirmwareVersion.Text)
+
+            ' Reopened, the dialog shows what was set; a Set error (send cycle missing) and then
+            ' Cancel leave the configuration as it was.
+            Dim shown As String = ""
+            OnDialog(Of frmLoggingConfiguration)(
+                Sub(dlg)
+                    Dim row As DataGridViewRow = dlg.dgvLoggingConfigurationCAN2Send.Rows(0)
+                    shown = String.Join("|", dlg.chkLoggingConfigurationCAN2LoggingEnable.Checked, dlg.cmbLoggingConfigurationCAN2LoggingBaud.Text,
+                                        dlg.txtLoggingConfigurationCAN2SendCycle.Text, row.Cells(2).Value, row.Cells(4).Value,
+                                        dlg.radLoggingConfigurationLoggingEndTime.Checked, dlg.txtLoggingConfigurationLoggingEndTimeElapsed.Text)
+                    dlg.txtLoggingConfigurationCAN1SendCycle.Text = ""
+                    dlg.txtLoggingConfigurationCAN2SendCycle.Text = "300"
+                    OnMessageBox()
+                    CallPrivate(dlg, "btnLoggingConfigurationSet_Click", Nothing, EventArgs.Empty)
+                    shown &= "|" & dlg.Visible
+                    CallPrivate(dlg, "btnLoggingConfigurationCancel_Click", Nothing, EventArgs.Empty)
+                End Sub)
+            CallPrivate(main, "execLoggingConfiguration")
+
+            Assert.Equal("True|1000Kbps|250|7FF|AB 01|True|90|True", shown)
+            Assert.Equal({"110:Logging Configuration Set Error.(CAN1 SendCycle)"}, _messages)
+            Assert.Equal(setText, Conf(main).getLoggingConfigurationString())
+            Assert.Contains("Configuration File : *A.LSS" & vbNewLine, main.lblLoggerFirmwareVersion.Text)
+            main.Close()
+        End Using
+    End Sub
+
+    Private Shared Sub SetLabel(main As frmMain, name As String)
+        main.GetType().GetField("_labelConfigFilename", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, name)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationFileSavedToPCLoadsBackTheSame()
+        Dim path As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "JOB6ROUND.LSS")
+        System.IO.File.Delete(path)
+        Using main As frmMain = NewMain()
+            FillRich(Conf(main))
+            Dim saved As String = Conf(main).getLoggingConfigurationString()
+
+            OnFileDialog(main.dlgFileSave, path)
+            CallPrivate(main, "execSaveConfigurationFileToPC")
+            Conf(main).clearAllLoggingConfiguration()
+            OnFileDialog(main.dlgFileOpen, path)
+            CallPrivate(main, "execLoadConfigurationFileFromPC")
+
+            Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(saved, System.IO.File.ReadAllText(path))
+            Assert.Contains("Configuration File : JOB6ROUND.LSS", main.lblLoggerFirmwareVersion.Text)
+            Assert.Empty(_messages)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileThatIsNoConfigurationGives119AndChangesNothing()
+        Dim path As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "JOB6BAD.LSS")
+        System.IO.File.WriteAllText(path, "[CAN1]" & vbCrLf & "Enable '1'" & vbCrLf & "Baudrate '9'" & vbCrLf & "[END]" & vbCrLf)
+        Using main As frmMain = NewMain()
+            FillRich(Conf(main))
+            Dim before As String = Conf(main).getLoggingConfigurationString()
+            Dim label As String = main.lblLoggerFirmwareVersion.Text
+
+            OnFileDialog(main.dlgFileOpen, path)
+            OnMessageBox()
+            CallPrivate(main, "execLoadConfigurationFileFromPC")
+
+            Assert.Equal({"119:Configuration File Format Error.(Item:Baudrate)"}, _messages)
+            Assert.Equal(before, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(label, main.lblLoggerFirmwareVersion.Text)
+            main.Close()
+        End Using
+    End Sub
+
+End Class
