@@ -218,8 +218,11 @@ Public Class frmLoadConfigurationFile
         ' Call function to set configuration from string.
         If strStatus.Length = 0 Then
 
-            ' Call function and pass string builder query results.
-            strStatus = _loggingConf.setLoggingConfigurationFromString(sbQueryText.ToString)
+            ' Call function and pass string builder query results. As Load From PC does, the text
+            ' is parsed into a separate configuration first, so a bad file leaves the current one.
+            Dim confRead As New LoggingConfiguration()
+            strStatus = confRead.setLoggingConfigurationFromString(sbQueryText.ToString)
+            If strStatus.Length = 0 Then _loggingConf.load(confRead)
         End If
 
         ' Display status message.
