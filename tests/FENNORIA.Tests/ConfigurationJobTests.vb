@@ -134,6 +134,33 @@ Public Class ConfigurationJobTests
     End Sub
 
     <Fact>
+    Public Sub BadWlanAddressOrPortIsRefusedWith160AndNothingIsSaved()
+        FENNORIA_Shared.setConnectionIPAddr(1, "127.0.0.1")
+        FENNORIA_Shared.setConnectionPortNum("8080")
+        Using main As frmMain = NewMain()
+            OnDialog(Of frmConnectionConfiguration)(
+                Sub(dlg)
+                    dlg.radConnectionConfigurationWLAN.Checked = True
+                    dlg.cmbConnectionConfigurationIPAddress.Text = "127.0.0.256"
+                    OnMessageBox()
+                    dlg.btnConnectionConfigurationOK.PerformClick()
+                    dlg.cmbConnectionConfigurationIPAddress.Text = "10.0.0.1"
+                    dlg.txtConnectionConfigurationPortNum.Text = ""
+                    OnMessageBox()
+                    dlg.btnConnectionConfigurationOK.PerformClick()
+                    dlg.btnConnectionConfigurationCancel.PerformClick()
+                End Sub)
+            CallPrivate(main, "execConnectionConfiguration")
+
+            Assert.Equal({"160:WLAN Input Error.", "160:WLAN Input Error."}, _messages)
+            Assert.Equal("127.0.0.1", FENNORIA_Shared.getConnectionIPAddr(1))
+            Assert.Equal("8080", FENNORIA_Shared.getConnectionPortNum())
+            Assert.Equal(8080, GetField(main, "_intConnectionPortNum"))
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoggingConfigurationSetIsKeptAndShownAgainCancelAndSetErrorsChangeNothing()
         Using main As frmMain = NewMain()
             SetLabel(main, "A.LSS")
