@@ -133,6 +133,156 @@ Public Class ConfigurationJobTests
         c.LogfileSaveMode = LoggingConfiguration.Logfile_SaveMode.APPEND
     End Sub
 
+    ''' <summary>A main window connected to the stand-in device over WLAN.</summary>
+    Private Shared Function ConnectedMain(dev As StandInDevice) As frmMain
+        dev.SetConnectionSettings()
+        Dim main As frmMain = NewMain()
+        CallPrivate(main, "execConnectClick")
+        Assert.StartsWith("WLAN Connect", main.lblLoggerFirmwareVersion.Text)
+        Return main
+    End Function
+
+    Private Shared Function Items(list As ListBox) As String
+        Return String.Join("/", list.Items.Cast(Of Object))
+    End Function
+
+    <Fact>
+    Public Sub ConnectionSettingsAreSavedAndTheNextConnectUsesThem()
+        FENNORIA_Shared.setConnectionITFType("0")
+        Using dev As New StandInDevice, main As frmMain = NewMain()
+            OnDialog(Of frmConnectionConfiguration)(
+                Sub(dlg)
+                    dlg.radConnectionConfigurationWLAN.Checked = True
+                    dlg.cmbConnectionConfigurationIPAddress.Text = "127.0.0.1"
+                    dlg.txtConnectionConfigurationPortNum.Text = dev.Port.ToString("X")
+                    dlg.txtConnectionConfigurationMemo.Text = "stand-in"
+                    dlg.btnConnectionConfigurationOK.PerformClick()
+                End Sub)
+            CallPrivate(main, "execConnectionConfiguration")
+            CallPrivate(main, "execConnectClick")
+
+            Assert.Empty(_messages)
+            Assert.StartsWith("WLAN Connect" & vbNewLine & "air Serial No. : " & dev.Serial, main.lblLoggerFirmwareVersion.Text)
+            Assert.Equal(dev.Port.ToString(), FENNORIA_Shared.getConnectionPortNum())
+            Assert.Equal("stand-in", FENNORIA_Shared.getConnectionMemo(1))
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationFilesOnTheAirAreSavedLoadedSelectedAndPurged()
+        Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
+            FillRich(Conf(main))
+            Dim saved As String = Conf(main).getLoggingConfigurationString()
+            For Each answer As DialogResult In {DialogResult.Yes, DialogResult.Yes}
+                OnDialog(Of frmSaveConfigurationFile)(
+                    Sub(dlg)
+                        dlg.txtSaveConfigurationFileName.Text = "job6"
+                        OnMessageBox(answer)
+                        dlg.btnSaveConfigurationFileSave.PerformClick()
+                    End Sub)
+                CallPrivate(main, "execSaveConfigurationFileToAir")
+            Next
+            Assert.Equal({"Over Write ?"}, _messages)
+            Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
+            Assert.Equal(saved, File.ReadAllText(Path.Combine(dev.DataFolder, "config", "job6.LSS")))
+            File.WriteAllText(Path.Combine(dev.DataFolder, "config", "OTHER.LSS"), saved)
+
+            Dim shown As String = ""
+            Conf(main).clearAllLoggingConfiguration()
+            SetLabel(main, "")
+            OnDialog(Of frmLoadConfigurationFile)(
+                Sub(dlg)
+                    shown = Items(dlg.lstLoadConfigurationFile)
+                    dlg.lstLoadConfigurationFile.SelectedItem = "job6.LSS"
+                    dlg.btnLoadConfigurationFileLoad.PerformClick()
+                End Sub)
+            CallPrivate(main, "execLoadConfigurationFileFromAir")
+            Assert.Equal("job6.LSS/OTHER.LSS", shown)
+            Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
+            Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
+
+            For Each pick As String In {"job6.LSS", Nothing}
+                OnDialog(Of frmSelectCurrentConfigurationFile)(
+                    Sub(dlg)
+                        shown = dlg.txtSelectCurrentConfigurationFileName.Text
+                        dlg.lstSelectCurrentConfigurationFile.SelectedItem = pick
+                        If pick Is Nothing Then dlg.btnSelectCurrentConfigurationFileCancel.PerformClick() Else dlg.btnSelectCurrentConfigurationFileSelect.PerformClick()
+                    End Sub)
+                CallPrivate(main, "execSelectCurrentConfigurationFile")
+            Next
+            Assert.Equal("job6.LSS", shown)
+
+            For Each purge As Boolean In {True, False}
+                OnDialog(Of frmPurgeConfigurationFile)(
+                    Sub(dlg)
+                        shown = Items(dlg.lstPurgeConfigurationFile)
+                        dlg.lstPurgeConfigurationFile.SelectedItem = "OTHER.LSS"
+                        If purge Then dlg.btnPurgeConfigurationFilePurge.PerformClick() Else dlg.btnPurgeConfigurationFileCancel.PerformClick()
+                    End Sub)
+                CallPrivate(main, "execPurgeConfigurationFile")
+            Next
+            Assert.Equal("job6.LSS", shown)
+            Assert.Equal({"Over Write ?"}, _messages)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileFromTheAirThatIsNoConfigurationGives119AndChangesNothing()
+        Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
+            File.WriteAllText(Path.Combine(dev.DataFolder, "config", "BAD.LSS"), "[CAN1]" & vbCrLf & "SendCycle '0'" & vbCrLf & "[END]" & vbCrLf)
+            FillRich(Conf(main))
+            Dim before As String = Conf(main).getLoggingConfigurationString()
+            Dim label As String = main.lblLoggerFirmwareVersion.Text
+            OnDialog(Of frmLoadConfigurationFile)(
+                Sub(dlg)
+                    OnMessageBox()
+                    dlg.btnLoadConfigurationFileLoad.PerformClick()
+                    dlg.btnLoadConfigurationFileCancel.PerformClick()
+                End Sub)
+            CallPrivate(main, "execLoadConfigurationFileFromAir")
+
+            Assert.Equal({"119:Configuration File Format Error.(Item:SendCycle)"}, _messages)
+            Assert.Equal(before, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(label, main.lblLoggerFirmwareVersion.Text)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScenarioFileIsTransferredThenSelectedAndNotSelected()
+        Dim scenario As String = Path.Combine(Path.GetTempPath(), "JOB6SCN.CSV")
+        File.WriteAllText(scenario, "1,2,3" & vbCrLf)
+        Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
+            OnFileDialog(main.dlgFileOpen, scenario)
+            OnMessageBox()
+            CallPrivate(main, "execTransferToAir")
+            Assert.Equal({"Transfer to air Finish."}, _messages)
+
+            Dim shown As String = ""
+            OnDialog(Of frmSelectCurrentSenarioFile)(
+                Sub(dlg)
+                    shown = Items(dlg.lstSelectCurrentSenarioFile)
+                    dlg.btnSelectCurrentSenarioFileSelect.PerformClick()
+                End Sub)
+            CallPrivate(main, "execSelectCurrentSenarioFile")
+            Assert.Equal("JOB6SCN.CSV", shown)
+            Assert.EndsWith(vbNewLine & "Senario File : JOB6SCN.CSV", main.lblLoggerFirmwareVersion.Text)
+
+            OnDialog(Of frmSelectCurrentSenarioFile)(
+                Sub(dlg)
+                    shown = dlg.txtSelectCurrentSenarioFileName.Text
+                    dlg.btnSelectCurrentSenarioFileDelete.PerformClick()
+                End Sub)
+            CallPrivate(main, "execSelectCurrentSenarioFile")
+            Assert.Equal("JOB6SCN.CSV", shown)
+            Assert.DoesNotContain("Senario File", main.lblLoggerFirmwareVersion.Text)
+            Assert.Single(_messages)
+            main.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BadWlanAddressOrPortIsRefusedWith160AndNothingIsSaved()
         FENNORIA_Shared.setConnectionIPAddr(1, "127.0.0.1")
