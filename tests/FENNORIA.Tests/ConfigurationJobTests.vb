@@ -82,6 +82,7 @@ Public Class ConfigurationJobTests
 
     ''' <summary>A configuration that uses every kind of item the text holds.</summary>
     Private Shared Sub FillRich(c As LoggingConfiguration)
+        c.clearAllLoggingConfiguration()
         c.CANxEnable(1) = LoggingConfiguration.En_Dis.ENABLE
         c.CANxBaudrate(1) = LoggingConfiguration.CanBaud.BAUD250K
         c.CANxSamplepoint(0) = LoggingConfiguration.CanSample.SAMPLE70PERCENT
@@ -313,6 +314,7 @@ Public Class ConfigurationJobTests
     <Fact>
     Public Sub LoggingConfigurationSetIsKeptAndShownAgainCancelAndSetErrorsChangeNothing()
         Using main As frmMain = NewMain()
+            FillRich(Conf(main))
             SetLabel(main, "A.LSS")
             OnDialog(Of frmLoggingConfiguration)(
                 Sub(dlg)
