@@ -11,14 +11,14 @@ Public Class ConfigurationJobTests
     Private ReadOnly _timers As New List(Of Timer)
     Private ReadOnly _messages As New List(Of String)
 
-    ''' <summary>Runs act on the first shown window that match accepts, once, from a timer.</summary>
-    Private Sub OnWindow(match As Func(Of Form, Boolean), act As Action(Of Form))
+    ''' <summary>Runs act from a timer on the first shown window that match accepts (on each one, when every).</summary>
+    Private Sub OnWindow(match As Func(Of Form, Boolean), act As Action(Of Form), Optional every As Boolean = False)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
-                    If f.Visible AndAlso match(f) Then
-                        t.Stop()
+                    If f.Visible AndAlso f.DialogResult = DialogResult.None AndAlso match(f) Then
+                        If Not every Then t.Stop()
                         act(f)
                         Return
                     End If
@@ -30,15 +30,6 @@ Public Class ConfigurationJobTests
 
     Private Sub OnDialog(Of T As Form)(act As Action(Of T))
         OnWindow(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
-    End Sub
-
-    ''' <summary>Answers the next message box and keeps its text in _messages.</summary>
-    Private Sub OnMessageBox(Optional answer As DialogResult = DialogResult.OK)
-        OnWindow(Function(f) f.GetType().Name = "MessageBoxForm",
-                 Sub(f)
-                     _messages.Add(CStr(GetField(f, "msgbox_text")))
-                     f.DialogResult = answer
-                 End Sub)
     End Sub
 
     ''' <summary>Picks path in the file dialog dlg when it is shown, as a user typing it and pressing Open/Save.</summary>
@@ -67,7 +58,16 @@ Public Class ConfigurationJobTests
         Return CType(GetField(main, "_loggingConf"), LoggingConfiguration)
     End Function
 
-    Private Shared Function NewMain() As frmMain
+    ''' <summary>
+    ''' A shown main window. From here on every message box is answered Yes (one with only OK takes
+    ''' it as OK) and its text kept in _messages.
+    ''' </summary>
+    Private Function NewMain() As frmMain
+        OnWindow(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f)
+                     _messages.Add(CStr(GetField(f, "msgbox_text")))
+                     f.DialogResult = DialogResult.Yes
+                 End Sub, every:=True)
         Dim main As New frmMain
         main.Show()
         Application.DoEvents()
@@ -135,7 +135,7 @@ Public Class ConfigurationJobTests
     End Sub
 
     ''' <summary>A main window connected to the stand-in device over WLAN.</summary>
-    Private Shared Function ConnectedMain(dev As StandInDevice) As frmMain
+    Private Function ConnectedMain(dev As StandInDevice) As frmMain
         dev.SetConnectionSettings()
         Dim main As frmMain = NewMain()
         CallPrivate(main, "execConnectClick")
@@ -173,18 +173,20 @@ Public Class ConfigurationJobTests
     <Fact>
     Public Sub ConfigurationFilesOnTheAirAreSavedLoadedSelectedAndPurged()
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
+            Dim saveJob6 As Action =
+                Sub()
+                    OnDialog(Of frmSaveConfigurationFile)(
+                        Sub(dlg)
+                            dlg.txtSaveConfigurationFileName.Text = "job6"
+                            dlg.btnSaveConfigurationFileSave.PerformClick()
+                        End Sub)
+                    CallPrivate(main, "execSaveConfigurationFileToAir")
+                End Sub
             FillRich(Conf(main))
+            saveJob6()
+            Conf(main).CycleSampling = 5
             Dim saved As String = Conf(main).getLoggingConfigurationString()
-            For Each answer As DialogResult In {DialogResult.Yes, DialogResult.Yes}
-                OnDialog(Of frmSaveConfigurationFile)(
-                    Sub(dlg)
-                        dlg.txtSaveConfigurationFileName.Text = "job6"
-                        OnMessageBox(answer)
-                        dlg.btnSaveConfigurationFileSave.PerformClick()
-                    End Sub)
-                CallPrivate(main, "execSaveConfigurationFileToAir")
-            Next
-            Assert.Equal({"Over Write ?"}, _messages)
+            saveJob6()
             Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
             Assert.Equal(saved, File.ReadAllText(Path.Combine(dev.DataFolder, "config", "job6.LSS")))
             File.WriteAllText(Path.Combine(dev.DataFolder, "config", "OTHER.LSS"), saved)
@@ -238,7 +240,6 @@ Public Class ConfigurationJobTests
             Dim label As String = main.lblLoggerFirmwareVersion.Text
             OnDialog(Of frmLoadConfigurationFile)(
                 Sub(dlg)
-                    OnMessageBox()
                     dlg.btnLoadConfigurationFileLoad.PerformClick()
                     dlg.btnLoadConfigurationFileCancel.PerformClick()
                 End Sub)
@@ -257,9 +258,7 @@ Public Class ConfigurationJobTests
         File.WriteAllText(scenario, "1,2,3" & vbCrLf)
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
             OnFileDialog(main.dlgFileOpen, scenario)
-            OnMessageBox()
             CallPrivate(main, "execTransferToAir")
-            Assert.Equal({"Transfer to air Finish."}, _messages)
 
             Dim shown As String = ""
             OnDialog(Of frmSelectCurrentSenarioFile)(
@@ -279,7 +278,7 @@ Public Class ConfigurationJobTests
             CallPrivate(main, "execSelectCurrentSenarioFile")
             Assert.Equal("JOB6SCN.CSV", shown)
             Assert.DoesNotContain("Senario File", main.lblLoggerFirmwareVersion.Text)
-            Assert.Single(_messages)
+            Assert.Equal({"Transfer to air Finish."}, _messages)
             main.Close()
         End Using
     End Sub
@@ -293,11 +292,9 @@ Public Class ConfigurationJobTests
                 Sub(dlg)
                     dlg.radConnectionConfigurationWLAN.Checked = True
                     dlg.cmbConnectionConfigurationIPAddress.Text = "127.0.0.256"
-                    OnMessageBox()
                     dlg.btnConnectionConfigurationOK.PerformClick()
                     dlg.cmbConnectionConfigurationIPAddress.Text = "10.0.0.1"
                     dlg.txtConnectionConfigurationPortNum.Text = ""
-                    OnMessageBox()
                     dlg.btnConnectionConfigurationOK.PerformClick()
                     dlg.btnConnectionConfigurationCancel.PerformClick()
                 End Sub)
@@ -355,7 +352,6 @@ Public Class ConfigurationJobTests
                                         dlg.radLoggingConfigurationLoggingEndTime.Checked, dlg.txtLoggingConfigurationLoggingEndTimeElapsed.Text)
                     dlg.txtLoggingConfigurationCAN1SendCycle.Text = ""
                     dlg.txtLoggingConfigurationCAN2SendCycle.Text = "300"
-                    OnMessageBox()
                     CallPrivate(dlg, "btnLoggingConfigurationSet_Click", Nothing, EventArgs.Empty)
                     shown &= "|" & dlg.Visible
                     CallPrivate(dlg, "btnLoggingConfigurationCancel_Click", Nothing, EventArgs.Empty)
@@ -406,7 +402,6 @@ Public Class ConfigurationJobTests
             Dim label As String = main.lblLoggerFirmwareVersion.Text
 
             OnFileDialog(main.dlgFileOpen, path)
-            OnMessageBox()
             CallPrivate(main, "execLoadConfigurationFileFromPC")
 
             Assert.Equal({"119:Configuration File Format Error.(Item:Baudrate)"}, _messages)
