@@ -74,6 +74,23 @@ Public Class ConfigurationJobTests
         Return main
     End Function
 
+    Private Shared Sub SetLabel(main As frmMain, name As String)
+        main.GetType().GetField("_labelConfigFilename", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, name)
+    End Sub
+
+    ''' <summary>A main window connected to the stand-in device over WLAN.</summary>
+    Private Function ConnectedMain(dev As StandInDevice) As frmMain
+        dev.SetConnectionSettings()
+        Dim main As frmMain = NewMain()
+        CallPrivate(main, "execConnectClick")
+        Assert.StartsWith("WLAN Connect", main.lblLoggerFirmwareVersion.Text)
+        Return main
+    End Function
+
+    Private Shared Function Items(list As ListBox) As String
+        Return String.Join("/", list.Items.Cast(Of Object))
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each t As Timer In _timers
             t.Dispose()
@@ -133,19 +150,6 @@ Public Class ConfigurationJobTests
         c.LogfileSplit = LoggingConfiguration.Logfile_Split.SIZE_2M
         c.LogfileSaveMode = LoggingConfiguration.Logfile_SaveMode.APPEND
     End Sub
-
-    ''' <summary>A main window connected to the stand-in device over WLAN.</summary>
-    Private Function ConnectedMain(dev As StandInDevice) As frmMain
-        dev.SetConnectionSettings()
-        Dim main As frmMain = NewMain()
-        CallPrivate(main, "execConnectClick")
-        Assert.StartsWith("WLAN Connect", main.lblLoggerFirmwareVersion.Text)
-        Return main
-    End Function
-
-    Private Shared Function Items(list As ListBox) As String
-        Return String.Join("/", list.Items.Cast(Of Object))
-    End Function
 
     <Fact>
     Public Sub ConnectionSettingsAreSavedAndTheNextConnectUsesThem()
@@ -366,26 +370,22 @@ Public Class ConfigurationJobTests
         End Using
     End Sub
 
-    Private Shared Sub SetLabel(main As frmMain, name As String)
-        main.GetType().GetField("_labelConfigFilename", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, name)
-    End Sub
-
     <Fact>
     Public Sub ConfigurationFileSavedToPCLoadsBackTheSame()
-        Dim path As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "JOB6ROUND.LSS")
-        System.IO.File.Delete(path)
+        Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6ROUND.LSS")
+        File.Delete(lss)
         Using main As frmMain = NewMain()
             FillRich(Conf(main))
             Dim saved As String = Conf(main).getLoggingConfigurationString()
 
-            OnFileDialog(main.dlgFileSave, path)
+            OnFileDialog(main.dlgFileSave, lss)
             CallPrivate(main, "execSaveConfigurationFileToPC")
             Conf(main).clearAllLoggingConfiguration()
-            OnFileDialog(main.dlgFileOpen, path)
+            OnFileDialog(main.dlgFileOpen, lss)
             CallPrivate(main, "execLoadConfigurationFileFromPC")
 
             Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
-            Assert.Equal(saved, System.IO.File.ReadAllText(path))
+            Assert.Equal(saved, File.ReadAllText(lss))
             Assert.Contains("Configuration File : JOB6ROUND.LSS", main.lblLoggerFirmwareVersion.Text)
             Assert.Empty(_messages)
             main.Close()
@@ -394,14 +394,14 @@ Public Class ConfigurationJobTests
 
     <Fact>
     Public Sub FileThatIsNoConfigurationGives119AndChangesNothing()
-        Dim path As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "JOB6BAD.LSS")
-        System.IO.File.WriteAllText(path, "[CAN1]" & vbCrLf & "Enable '1'" & vbCrLf & "Baudrate '9'" & vbCrLf & "[END]" & vbCrLf)
+        Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6BAD.LSS")
+        File.WriteAllText(lss, "[CAN1]" & vbCrLf & "Enable '1'" & vbCrLf & "Baudrate '9'" & vbCrLf & "[END]" & vbCrLf)
         Using main As frmMain = NewMain()
             FillRich(Conf(main))
             Dim before As String = Conf(main).getLoggingConfigurationString()
             Dim label As String = main.lblLoggerFirmwareVersion.Text
 
-            OnFileDialog(main.dlgFileOpen, path)
+            OnFileDialog(main.dlgFileOpen, lss)
             CallPrivate(main, "execLoadConfigurationFileFromPC")
 
             Assert.Equal({"119:Configuration File Format Error.(Item:Baudrate)"}, _messages)
