@@ -135,6 +135,19 @@ Public Class ConfigurationJobTests
         c.CANxSendDLC(0, 0) = 3
         c.CANxSendData(0, 0, 0) = &HA
         c.CANxSendData(0, 0, 2) = &HFF
+        c.CANxReceiveFilterItemEnable(0, 0) = LoggingConfiguration.En_Dis.ENABLE
+        c.CANxReceiveFilterProcess(0, 0) = LoggingConfiguration.CanFilterReceive.DISCARD
+        c.CANxReceiveFilterCanID(0, 0) = &H100
+        c.CANxReceiveFilterCanIDMask(0, 0) = &H700
+        c.CANxDataFilterCount(0, 7) = 1
+        c.CANxDataFilterconditional(0, 7, 0) = LoggingConfiguration.conditionalexpression.OVER
+        c.CANxDataFilterByte(0, 7, 0) = 0
+        c.CANxDataFilterBit(0, 7, 0) = 7
+        c.CANxDataFilterSize(0, 7, 0) = 32
+        c.CANxDataFilterData1(0, 7, 0) = 5
+        c.CANxDataFilterData2(0, 7, 0) = 4294967295L
+        c.StartConditionTriggerIN = LoggingConfiguration.S_Condition_TrigIN.ACC_LEVEL
+        c.EndConditionTriggerIN = LoggingConfiguration.E_Condition_TrigIN.TRG_LEVEL
         c.StartEndTrigger = LoggingConfiguration.S_E_Trigger.TRG_LEVEL
         c.StartCondition = LoggingConfiguration.S_Condition.CAN_RECEIVE
         c.StartConditionCanChannel = LoggingConfiguration.CanChannel.CH2
@@ -333,16 +346,21 @@ Public Class ConfigurationJobTests
                 End Sub)
             CallPrivate(main, "execLoggingConfiguration")
 
-            Dim c As LoggingConfiguration = Conf(main)
-            Dim setText As String = c.getLoggingConfigurationString()
-            Assert.Equal(LoggingConfiguration.En_Dis.ENABLE, c.CANxEnable(1))
-            Assert.Equal(LoggingConfiguration.CanBaud.BAUD1000K, c.CANxBaudrate(1))
-            Assert.Equal(250, c.CANxSendCycle(1))
-            Assert.Equal(&H7FF, c.CANxSendCanID(1, 0))
-            Assert.Equal(2, c.CANxSendDLC(1, 0))
-            Assert.Equal(CByte(&H1), c.CANxSendData(1, 0, 1))
-            Assert.Equal(LoggingConfiguration.E_Condition.TIME, c.EndCondition)
-            Assert.Equal(90, c.EndConditionTime)
+            ' What was typed is kept, and every other page saves back what it showed.
+            Dim expected As New LoggingConfiguration
+            FillRich(expected)
+            expected.CANxEnable(1) = LoggingConfiguration.En_Dis.ENABLE
+            expected.CANxBaudrate(1) = LoggingConfiguration.CanBaud.BAUD1000K
+            expected.CANxSendCycle(1) = 250
+            expected.CANxSendItemEnable(1, 0) = LoggingConfiguration.En_Dis.ENABLE
+            expected.CANxSendCanID(1, 0) = &H7FF
+            expected.CANxSendDLC(1, 0) = 2
+            expected.CANxSendData(1, 0, 0) = &HAB
+            expected.CANxSendData(1, 0, 1) = &H1
+            expected.EndCondition = LoggingConfiguration.E_Condition.TIME
+            expected.EndConditionTime = 90
+            Dim setText As String = expected.getLoggingConfigurationString()
+            Assert.Equal(setText, Conf(main).getLoggingConfigurationString())
             Assert.Contains("Configuration File : *A.LSS", main.lblLoggerFirmwareVersion.Text)
 
             ' Reopened, the dialog shows what was set; a Set error (send cycle missing) and then
