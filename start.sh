@@ -3,8 +3,9 @@
 # stand-in air unit (stubs/AirDevice) listening on 127.0.0.1 first; it stops when FENNORIA exits.
 set -euo pipefail
 cd "$(dirname "$0")"
-# The stand-in's settings, in one place; the environment overrides them. Point the program at it
-# with Logger > Connection Configuration: WLAN, IP 127.0.0.1, the port in hex (50000 = C350).
+# The stand-in's settings, in one place; the environment overrides them. The program reaches it over
+# USB (the default) through the libusb-1.0 stand-in, or with Logger > Connection Configuration:
+# WLAN, IP 127.0.0.1, the port in hex (50000 = C350).
 export FENNORIA_AIR_PORT=${FENNORIA_AIR_PORT:-50000}
 export FENNORIA_AIR_DATA=${FENNORIA_AIR_DATA:-$HOME/fennoria-air}
 export FENNORIA_AIR_SERIAL=${FENNORIA_AIR_SERIAL:-A0000001}
@@ -20,5 +21,8 @@ for _ in $(seq 50); do
     (exec 3<>/dev/tcp/127.0.0.1/$FENNORIA_AIR_PORT) 2>/dev/null && break
     sleep 0.1
 done
+# The libusb-1.0 stand-in (stubs/libusb-1.0.c) is found before the real one.
+mkdir -p stubs/bin && gcc -shared -fPIC -O2 -o stubs/bin/libusb-1.0.so.0 stubs/libusb-1.0.c
+export LD_LIBRARY_PATH="$PWD/stubs/bin${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all
 mono 001_FENNORIA/src/bin/Debug/net48/FENNORIA.exe
