@@ -6,18 +6,27 @@ Imports FENNORIA.Tests.LogJobTests
 ''' </summary>
 Public Class LogDeviceJobTests
 
-    ''' <summary>A main window connected to dev, its CAN1 logging with ACK (so it can send), nothing else.</summary>
-    Private Shared Function Connected(dev As StandInDevice) As frmMain
+    ''' <summary>
+    ''' A main window connected to dev. It starts with the logging configuration of default.lss, as
+    ''' left by the last session: CAN1 logging with ACK (so that it can send), plus what configure sets.
+    ''' </summary>
+    Private Shared Function Connected(dev As StandInDevice, Optional configure As Action(Of LoggingConfiguration) = Nothing) As frmMain
+        Dim conf As New LoggingConfiguration
+        conf.StartBefore = 0
+        conf.NoiseFilter = 10
+        conf.SleepTime = 10
+        conf.CANxSendCycle(0) = 1000
+        conf.CANxSendCycle(1) = 1000
+        conf.CANxEnable(0) = LoggingConfiguration.En_Dis.ENABLE
+        conf.CANxReceiveACK(0) = LoggingConfiguration.CanAck.ACK_ON
+        If configure IsNot Nothing Then configure(conf)
+        IO.File.WriteAllText(FENNORIA_Shared.getAZ992AppDataFolder() & "default.lss", conf.getLoggingConfigurationString())
         dev.SetConnectionSettings()
         Dim main As New frmMain
         main.Show()
+        Assert.Equal(conf.getLoggingConfigurationString(), Configuration(main).getLoggingConfigurationString())
         Invoke(main, "execConnectClick")
         Assert.True(main.mnuDisconnect.Enabled)
-        ' Other tests' settings (default.lss) give way to the defaults.
-        Invoke(main, "loadLoggingConfDefault")
-        Dim conf As LoggingConfiguration = Configuration(main)
-        conf.CANxEnable(0) = LoggingConfiguration.En_Dis.ENABLE
-        conf.CANxReceiveACK(0) = LoggingConfiguration.CanAck.ACK_ON
         Return main
     End Function
 
@@ -31,16 +40,16 @@ Public Class LogDeviceJobTests
 
     <Fact>
     Public Sub LoggerStartShowsTheCyclicFramesAndStopKeepsTheWindow()
-        Using dev As New StandInDevice, main As frmMain = Connected(dev)
-            Dim conf As LoggingConfiguration = Configuration(main)
-            conf.CANxSendEnable(0) = LoggingConfiguration.En_Dis.ENABLE
-            conf.CANxSendCycle(0) = 50
-            conf.CANxSendItemEnable(0, 0) = LoggingConfiguration.En_Dis.ENABLE
-            conf.CANxSendCanID(0, 0) = &H123
-            conf.CANxSendDLC(0, 0) = 2
-            conf.CANxSendData(0, 0, 0) = &HA5
-            conf.CANxSendData(0, 0, 1) = &H5A
-
+        Using dev As New StandInDevice, main As frmMain = Connected(dev,
+                Sub(conf)
+                    conf.CANxSendEnable(0) = LoggingConfiguration.En_Dis.ENABLE
+                    conf.CANxSendCycle(0) = 50
+                    conf.CANxSendItemEnable(0, 0) = LoggingConfiguration.En_Dis.ENABLE
+                    conf.CANxSendCanID(0, 0) = &H123
+                    conf.CANxSendDLC(0, 0) = 2
+                    conf.CANxSendData(0, 0, 0) = &HA5
+                    conf.CANxSendData(0, 0, 1) = &H5A
+                End Sub)
             Invoke(main, "btnLoggingStart_Click", Nothing, EventArgs.Empty)
             Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
             Assert.Equal("Monitoring", view.Text)
