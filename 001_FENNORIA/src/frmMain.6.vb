@@ -338,7 +338,12 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub mnuWebPage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuWebPage.Click
         ' Process.Start with a web address hands it to the default browser through the shell.
-        System.Diagnostics.Process.Start("https://www.vendor.example/support/?m=Login")
+        ' Mono has no such shell on Linux, so there the address goes to the desktop's xdg-open.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "https://www.vendor.example/support/?m=Login")
+        Else
+            System.Diagnostics.Process.Start("https://www.vendor.example/support/?m=Login")
+        End If
     End Sub
 
     Private Sub showVersionLabel()
