@@ -325,6 +325,7 @@ Partial Public Class frmMain
                 Call setConfigurationFileName(dlgFileOpen.SafeFileName)
                 _labelConfigFilename = dlgFileOpen.SafeFileName
                 showVersionLabel()
+                checkOneshotSendChannel()
             Else
                 MsgBox(errMsg, MsgBoxStyle.Critical, "FENNORIA")
             End If
@@ -347,6 +348,7 @@ Partial Public Class frmMain
             If dialogresult = Windows.Forms.DialogResult.OK Then
                 _labelConfigFilename = getConfigurationFileName()
                 showVersionLabel()
+                checkOneshotSendChannel()
             End If
         End Using
     End Sub

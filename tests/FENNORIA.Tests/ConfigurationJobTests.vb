@@ -399,8 +399,12 @@ Public Class ConfigurationJobTests
             OnFileDialog(main.dlgFileSave, lss)
             CallPrivate(main, "execSaveConfigurationFileToPC")
             Conf(main).clearAllLoggingConfiguration()
+            main.cmbOneshotSendChannel.SelectedIndex = 1
+            Assert.Equal(System.Drawing.Color.Pink, main.cmbOneshotSendChannel.BackColor)
             OnFileDialog(main.dlgFileOpen, lss)
             CallPrivate(main, "execLoadConfigurationFileFromPC")
+            ' The one-shot channel follows the loaded configuration (CAN2 on, with ACK).
+            Assert.Equal(System.Drawing.Color.White, main.cmbOneshotSendChannel.BackColor)
 
             Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
             Assert.Equal(saved, File.ReadAllText(lss))
