@@ -400,6 +400,7 @@ Public Class ConfigurationJobTests
             CallPrivate(main, "execSaveConfigurationFileToPC")
             Conf(main).clearAllLoggingConfiguration()
             main.cmbOneshotSendChannel.SelectedIndex = 1
+            CallPrivate(main, "checkOneshotSendChannel")
             Assert.Equal(System.Drawing.Color.Pink, main.cmbOneshotSendChannel.BackColor)
             OnFileDialog(main.dlgFileOpen, lss)
             CallPrivate(main, "execLoadConfigurationFileFromPC")
