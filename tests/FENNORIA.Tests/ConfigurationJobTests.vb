@@ -1,100 +1,19 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The jobs of connection settings, logging configuration, configuration files and scenario files,
-''' run through the main window's own menu methods. Modal windows they open are driven from a
-''' timer (see OnWindow).
+''' run through the main window's own menu methods. Every message box is answered Yes (one with only
+''' OK takes it as OK) and its text kept; the other modal windows are driven from the handle of Run.
 ''' </summary>
 Public Class ConfigurationJobTests
     Implements IDisposable
 
-    Private ReadOnly _timers As New List(Of Timer)
-    Private ReadOnly _messages As New List(Of String)
-
-    ''' <summary>Runs act from a timer on the first shown window that match accepts (on each one, when every).</summary>
-    Private Sub OnWindow(match As Func(Of Form, Boolean), act As Action(Of Form), Optional every As Boolean = False)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms
-                    If f.Visible AndAlso f.DialogResult = DialogResult.None AndAlso match(f) Then
-                        If Not every Then t.Stop()
-                        act(f)
-                        Return
-                    End If
-                Next
-            End Sub
-        _timers.Add(t)
-        t.Start()
-    End Sub
-
-    Private Sub OnDialog(Of T As Form)(act As Action(Of T))
-        OnWindow(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
-    End Sub
-
-    ''' <summary>Picks path in the file dialog dlg when it is shown, as a user typing it and pressing Open/Save.</summary>
-    Private Sub OnFileDialog(dlg As FileDialog, path As String)
-        OnWindow(Function(f) f Is GetField(dlg, "form"),
-                 Sub(f)
-                     CType(GetField(dlg, "fileNameComboBox"), ComboBox).Text = path
-                     CType(GetField(dlg, "openSaveButton"), Button).PerformClick()
-                 End Sub)
-    End Sub
-
-    Private Shared Function GetField(target As Object, name As String) As Object
-        Dim t As Type = target.GetType()
-        Do
-            Dim fi As FieldInfo = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-            If fi IsNot Nothing Then Return fi.GetValue(target)
-            t = t.BaseType
-        Loop
-    End Function
-
-    Private Shared Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, args)
-    End Function
-
-    Private Shared Function Conf(main As frmMain) As LoggingConfiguration
-        Return CType(GetField(main, "_loggingConf"), LoggingConfiguration)
-    End Function
-
-    ''' <summary>
-    ''' A shown main window. From here on every message box is answered Yes (one with only OK takes
-    ''' it as OK) and its text kept in _messages.
-    ''' </summary>
-    Private Function NewMain() As frmMain
-        OnWindow(Function(f) f.GetType().Name = "MessageBoxForm",
-                 Sub(f)
-                     _messages.Add(CStr(GetField(f, "msgbox_text")))
-                     f.DialogResult = DialogResult.Yes
-                 End Sub, every:=True)
-        Dim main As New frmMain
-        main.Show()
-        Application.DoEvents()
-        Return main
-    End Function
-
-    Private Shared Sub SetLabel(main As frmMain, name As String)
-        main.GetType().GetField("_labelConfigFilename", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, name)
-    End Sub
-
-    ''' <summary>A main window connected to the stand-in device over WLAN.</summary>
-    Private Function ConnectedMain(dev As StandInDevice) As frmMain
-        dev.SetConnectionSettings()
-        Dim main As frmMain = NewMain()
-        CallPrivate(main, "execConnectClick")
-        Assert.StartsWith("WLAN Connect", main.lblLoggerFirmwareVersion.Text)
-        Return main
-    End Function
+    Private ReadOnly _answers As New ModalAnswers(DialogResult.Yes)
 
     Private Shared Function Items(list As ListBox) As String
         Return String.Join("/", list.Items.Cast(Of Object))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each t As Timer In _timers
-            t.Dispose()
-        Next
+        _answers.Dispose()
     End Sub
 
     ''' <summary>A configuration that uses every kind of item the text holds.</summary>
@@ -168,18 +87,17 @@ Public Class ConfigurationJobTests
     Public Sub ConnectionSettingsAreSavedAndTheNextConnectUsesThem()
         FENNORIA_Shared.setConnectionITFType("0")
         Using dev As New StandInDevice, main As frmMain = NewMain()
-            OnDialog(Of frmConnectionConfiguration)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execConnectionConfiguration"),
+                Sub(dlg As frmConnectionConfiguration)
                     dlg.radConnectionConfigurationWLAN.Checked = True
                     dlg.cmbConnectionConfigurationIPAddress.Text = "127.0.0.1"
                     dlg.txtConnectionConfigurationPortNum.Text = dev.Port.ToString("X")
                     dlg.txtConnectionConfigurationMemo.Text = "stand-in"
                     dlg.btnConnectionConfigurationOK.PerformClick()
                 End Sub)
-            CallPrivate(main, "execConnectionConfiguration")
             CallPrivate(main, "execConnectClick")
 
-            Assert.Empty(_messages)
+            Assert.Empty(_answers.Messages)
             Assert.StartsWith("WLAN Connect" & vbNewLine & "air Serial No. : " & dev.Serial, main.lblLoggerFirmwareVersion.Text)
             Assert.Equal(dev.Port.ToString(), FENNORIA_Shared.getConnectionPortNum())
             Assert.Equal("stand-in", FENNORIA_Shared.getConnectionMemo(1))
@@ -192,58 +110,54 @@ Public Class ConfigurationJobTests
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
             Dim saveJob6 As Action =
                 Sub()
-                    OnDialog(Of frmSaveConfigurationFile)(
-                        Sub(dlg)
+                    _answers.Run(Sub() CallPrivate(main, "execSaveConfigurationFileToAir"),
+                        Sub(dlg As frmSaveConfigurationFile)
                             dlg.txtSaveConfigurationFileName.Text = "job6"
                             dlg.btnSaveConfigurationFileSave.PerformClick()
                         End Sub)
-                    CallPrivate(main, "execSaveConfigurationFileToAir")
                 End Sub
-            FillRich(Conf(main))
+            FillRich(LoggingConfigurationOf(main))
             saveJob6()
-            Conf(main).CycleSampling = 5
-            Dim saved As String = Conf(main).getLoggingConfigurationString()
+            LoggingConfigurationOf(main).CycleSampling = 5
+            Dim saved As String = LoggingConfigurationOf(main).getLoggingConfigurationString()
             saveJob6()
             Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
             Assert.Equal(saved, File.ReadAllText(Path.Combine(dev.DataFolder, "config", "job6.LSS")))
             File.WriteAllText(Path.Combine(dev.DataFolder, "config", "OTHER.LSS"), saved)
 
             Dim shown As String = ""
-            Conf(main).clearAllLoggingConfiguration()
-            SetLabel(main, "")
-            OnDialog(Of frmLoadConfigurationFile)(
-                Sub(dlg)
+            LoggingConfigurationOf(main).clearAllLoggingConfiguration()
+            SetField(main, "_labelConfigFilename", "")
+            _answers.Run(Sub() CallPrivate(main, "execLoadConfigurationFileFromAir"),
+                Sub(dlg As frmLoadConfigurationFile)
                     shown = Items(dlg.lstLoadConfigurationFile)
                     dlg.lstLoadConfigurationFile.SelectedItem = "job6.LSS"
                     dlg.btnLoadConfigurationFileLoad.PerformClick()
                 End Sub)
-            CallPrivate(main, "execLoadConfigurationFileFromAir")
             Assert.Equal("job6.LSS/OTHER.LSS", shown)
-            Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(saved, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
 
             For Each pick As String In {"job6.LSS", Nothing}
-                OnDialog(Of frmSelectCurrentConfigurationFile)(
-                    Sub(dlg)
+                _answers.Run(Sub() CallPrivate(main, "execSelectCurrentConfigurationFile"),
+                    Sub(dlg As frmSelectCurrentConfigurationFile)
                         shown = dlg.txtSelectCurrentConfigurationFileName.Text
                         dlg.lstSelectCurrentConfigurationFile.SelectedItem = pick
                         If pick Is Nothing Then dlg.btnSelectCurrentConfigurationFileCancel.PerformClick() Else dlg.btnSelectCurrentConfigurationFileSelect.PerformClick()
                     End Sub)
-                CallPrivate(main, "execSelectCurrentConfigurationFile")
             Next
             Assert.Equal("job6.LSS", shown)
 
             For Each purge As Boolean In {True, False}
-                OnDialog(Of frmPurgeConfigurationFile)(
-                    Sub(dlg)
+                _answers.Run(Sub() CallPrivate(main, "execPurgeConfigurationFile"),
+                    Sub(dlg As frmPurgeConfigurationFile)
                         shown = Items(dlg.lstPurgeConfigurationFile)
                         dlg.lstPurgeConfigurationFile.SelectedItem = "OTHER.LSS"
                         If purge Then dlg.btnPurgeConfigurationFilePurge.PerformClick() Else dlg.btnPurgeConfigurationFileCancel.PerformClick()
                     End Sub)
-                CallPrivate(main, "execPurgeConfigurationFile")
             Next
             Assert.Equal("job6.LSS", shown)
-            Assert.Equal({"Over Write ?"}, _messages)
+            Assert.Equal({"Over Write ?"}, _answers.Messages)
             main.Close()
         End Using
     End Sub
@@ -252,18 +166,17 @@ Public Class ConfigurationJobTests
     Public Sub FileFromTheAirThatIsNoConfigurationGives119AndChangesNothing()
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
             File.WriteAllText(Path.Combine(dev.DataFolder, "config", "BAD.LSS"), "[CAN1]" & vbCrLf & "SendCycle '0'" & vbCrLf & "[END]" & vbCrLf)
-            FillRich(Conf(main))
-            Dim before As String = Conf(main).getLoggingConfigurationString()
+            FillRich(LoggingConfigurationOf(main))
+            Dim before As String = LoggingConfigurationOf(main).getLoggingConfigurationString()
             Dim label As String = main.lblLoggerFirmwareVersion.Text
-            OnDialog(Of frmLoadConfigurationFile)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execLoadConfigurationFileFromAir"),
+                Sub(dlg As frmLoadConfigurationFile)
                     dlg.btnLoadConfigurationFileLoad.PerformClick()
                     dlg.btnLoadConfigurationFileCancel.PerformClick()
                 End Sub)
-            CallPrivate(main, "execLoadConfigurationFileFromAir")
 
-            Assert.Equal({"119:Configuration File Format Error.(Item:SendCycle)"}, _messages)
-            Assert.Equal(before, Conf(main).getLoggingConfigurationString())
+            Assert.Equal({"119:Configuration File Format Error.(Item:SendCycle)"}, _answers.Messages)
+            Assert.Equal(before, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Equal(label, main.lblLoggerFirmwareVersion.Text)
             main.Close()
         End Using
@@ -274,28 +187,25 @@ Public Class ConfigurationJobTests
         Dim scenario As String = Path.Combine(Path.GetTempPath(), "JOB6SCN.CSV")
         File.WriteAllText(scenario, "1,2,3" & vbCrLf)
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
-            OnFileDialog(main.dlgFileOpen, scenario)
-            CallPrivate(main, "execTransferToAir")
+            _answers.Run(Sub() CallPrivate(main, "execTransferToAir"), Sub(f) ChooseFile(main.dlgFileOpen, scenario))
 
             Dim shown As String = ""
-            OnDialog(Of frmSelectCurrentSenarioFile)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execSelectCurrentSenarioFile"),
+                Sub(dlg As frmSelectCurrentSenarioFile)
                     shown = Items(dlg.lstSelectCurrentSenarioFile)
                     dlg.btnSelectCurrentSenarioFileSelect.PerformClick()
                 End Sub)
-            CallPrivate(main, "execSelectCurrentSenarioFile")
             Assert.Equal("JOB6SCN.CSV", shown)
             Assert.EndsWith(vbNewLine & "Senario File : JOB6SCN.CSV", main.lblLoggerFirmwareVersion.Text)
 
-            OnDialog(Of frmSelectCurrentSenarioFile)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execSelectCurrentSenarioFile"),
+                Sub(dlg As frmSelectCurrentSenarioFile)
                     shown = dlg.txtSelectCurrentSenarioFileName.Text
                     dlg.btnSelectCurrentSenarioFileDelete.PerformClick()
                 End Sub)
-            CallPrivate(main, "execSelectCurrentSenarioFile")
             Assert.Equal("JOB6SCN.CSV", shown)
             Assert.DoesNotContain("Senario File", main.lblLoggerFirmwareVersion.Text)
-            Assert.Equal({"Transfer to air Finish."}, _messages)
+            Assert.Equal({"Transfer to air Finish."}, _answers.Messages)
             main.Close()
         End Using
     End Sub
@@ -305,8 +215,8 @@ Public Class ConfigurationJobTests
         FENNORIA_Shared.setConnectionIPAddr(1, "127.0.0.1")
         FENNORIA_Shared.setConnectionPortNum("8080")
         Using main As frmMain = NewMain()
-            OnDialog(Of frmConnectionConfiguration)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execConnectionConfiguration"),
+                Sub(dlg As frmConnectionConfiguration)
                     dlg.radConnectionConfigurationWLAN.Checked = True
                     dlg.cmbConnectionConfigurationIPAddress.Text = "127.0.0.256"
                     dlg.btnConnectionConfigurationOK.PerformClick()
@@ -315,9 +225,8 @@ Public Class ConfigurationJobTests
                     dlg.btnConnectionConfigurationOK.PerformClick()
                     dlg.btnConnectionConfigurationCancel.PerformClick()
                 End Sub)
-            CallPrivate(main, "execConnectionConfiguration")
 
-            Assert.Equal({"160:WLAN Input Error.", "160:WLAN Input Error."}, _messages)
+            Assert.Equal({"160:WLAN Input Error.", "160:WLAN Input Error."}, _answers.Messages)
             Assert.Equal("127.0.0.1", FENNORIA_Shared.getConnectionIPAddr(1))
             Assert.Equal("8080", FENNORIA_Shared.getConnectionPortNum())
             Assert.Equal(8080, GetField(main, "_intConnectionPortNum"))
@@ -328,10 +237,10 @@ Public Class ConfigurationJobTests
     <Fact>
     Public Sub LoggingConfigurationSetIsKeptAndShownAgainCancelAndSetErrorsChangeNothing()
         Using main As frmMain = NewMain()
-            FillRich(Conf(main))
-            SetLabel(main, "A.LSS")
-            OnDialog(Of frmLoggingConfiguration)(
-                Sub(dlg)
+            FillRich(LoggingConfigurationOf(main))
+            SetField(main, "_labelConfigFilename", "A.LSS")
+            _answers.Run(Sub() CallPrivate(main, "execLoggingConfiguration"),
+                Sub(dlg As frmLoggingConfiguration)
                     dlg.chkLoggingConfigurationCAN2LoggingEnable.Checked = True
                     dlg.cmbLoggingConfigurationCAN2LoggingBaud.SelectedIndex = 3
                     dlg.txtLoggingConfigurationCAN2SendCycle.Text = "250"
@@ -344,7 +253,6 @@ Public Class ConfigurationJobTests
                     dlg.txtLoggingConfigurationLoggingEndTimeElapsed.Text = "90"
                     CallPrivate(dlg, "btnLoggingConfigurationSet_Click", Nothing, EventArgs.Empty)
                 End Sub)
-            CallPrivate(main, "execLoggingConfiguration")
 
             ' What was typed is kept, and every other page saves back what it showed.
             Dim expected As New LoggingConfiguration
@@ -360,14 +268,14 @@ Public Class ConfigurationJobTests
             expected.EndCondition = LoggingConfiguration.E_Condition.TIME
             expected.EndConditionTime = 90
             Dim setText As String = expected.getLoggingConfigurationString()
-            Assert.Equal(setText, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(setText, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Contains("Configuration File : *A.LSS", main.lblLoggerFirmwareVersion.Text)
 
             ' Reopened, the dialog shows what was set; a Set error (send cycle missing) and then
             ' Cancel leave the configuration as it was.
             Dim shown As String = ""
-            OnDialog(Of frmLoggingConfiguration)(
-                Sub(dlg)
+            _answers.Run(Sub() CallPrivate(main, "execLoggingConfiguration"),
+                Sub(dlg As frmLoggingConfiguration)
                     Dim row As DataGridViewRow = dlg.dgvLoggingConfigurationCAN2Send.Rows(0)
                     shown = String.Join("|", dlg.chkLoggingConfigurationCAN2LoggingEnable.Checked, dlg.cmbLoggingConfigurationCAN2LoggingBaud.Text,
                                         dlg.txtLoggingConfigurationCAN2SendCycle.Text, row.Cells(2).Value, row.Cells(4).Value,
@@ -378,11 +286,10 @@ Public Class ConfigurationJobTests
                     shown &= "|" & dlg.Visible
                     CallPrivate(dlg, "btnLoggingConfigurationCancel_Click", Nothing, EventArgs.Empty)
                 End Sub)
-            CallPrivate(main, "execLoggingConfiguration")
 
             Assert.Equal("True|1000Kbps|250|7FF|AB 01|True|90|True", shown)
-            Assert.Equal({"110:Logging Configuration Set Error.(CAN1 SendCycle)"}, _messages)
-            Assert.Equal(setText, Conf(main).getLoggingConfigurationString())
+            Assert.Equal({"110:Logging Configuration Set Error.(CAN1 SendCycle)"}, _answers.Messages)
+            Assert.Equal(setText, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Contains("Configuration File : *A.LSS" & vbNewLine, main.lblLoggerFirmwareVersion.Text)
             main.Close()
         End Using
@@ -393,24 +300,22 @@ Public Class ConfigurationJobTests
         Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6ROUND.LSS")
         File.Delete(lss)
         Using main As frmMain = NewMain()
-            FillRich(Conf(main))
-            Dim saved As String = Conf(main).getLoggingConfigurationString()
+            FillRich(LoggingConfigurationOf(main))
+            Dim saved As String = LoggingConfigurationOf(main).getLoggingConfigurationString()
 
-            OnFileDialog(main.dlgFileSave, lss)
-            CallPrivate(main, "execSaveConfigurationFileToPC")
-            Conf(main).clearAllLoggingConfiguration()
+            _answers.Run(Sub() CallPrivate(main, "execSaveConfigurationFileToPC"), Sub(f) ChooseFile(main.dlgFileSave, lss))
+            LoggingConfigurationOf(main).clearAllLoggingConfiguration()
             main.cmbOneshotSendChannel.SelectedIndex = 1
             CallPrivate(main, "checkOneshotSendChannel")
             Assert.Equal(System.Drawing.Color.Pink, main.cmbOneshotSendChannel.BackColor)
-            OnFileDialog(main.dlgFileOpen, lss)
-            CallPrivate(main, "execLoadConfigurationFileFromPC")
+            _answers.Run(Sub() CallPrivate(main, "execLoadConfigurationFileFromPC"), Sub(f) ChooseFile(main.dlgFileOpen, lss))
             ' The one-shot channel follows the loaded configuration (CAN2 on, with ACK).
             Assert.Equal(System.Drawing.Color.White, main.cmbOneshotSendChannel.BackColor)
 
-            Assert.Equal(saved, Conf(main).getLoggingConfigurationString())
+            Assert.Equal(saved, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Equal(saved, File.ReadAllText(lss))
             Assert.Contains("Configuration File : JOB6ROUND.LSS", main.lblLoggerFirmwareVersion.Text)
-            Assert.Empty(_messages)
+            Assert.Empty(_answers.Messages)
             main.Close()
         End Using
     End Sub
@@ -420,15 +325,14 @@ Public Class ConfigurationJobTests
         Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6BAD.LSS")
         File.WriteAllText(lss, "[CAN1]" & vbCrLf & "Enable '1'" & vbCrLf & "Baudrate '9'" & vbCrLf & "[END]" & vbCrLf)
         Using main As frmMain = NewMain()
-            FillRich(Conf(main))
-            Dim before As String = Conf(main).getLoggingConfigurationString()
+            FillRich(LoggingConfigurationOf(main))
+            Dim before As String = LoggingConfigurationOf(main).getLoggingConfigurationString()
             Dim label As String = main.lblLoggerFirmwareVersion.Text
 
-            OnFileDialog(main.dlgFileOpen, lss)
-            CallPrivate(main, "execLoadConfigurationFileFromPC")
+            _answers.Run(Sub() CallPrivate(main, "execLoadConfigurationFileFromPC"), Sub(f) ChooseFile(main.dlgFileOpen, lss))
 
-            Assert.Equal({"119:Configuration File Format Error.(Item:Baudrate)"}, _messages)
-            Assert.Equal(before, Conf(main).getLoggingConfigurationString())
+            Assert.Equal({"119:Configuration File Format Error.(Item:Baudrate)"}, _answers.Messages)
+            Assert.Equal(before, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Equal(label, main.lblLoggerFirmwareVersion.Text)
             main.Close()
         End Using

@@ -1,33 +1,14 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Connecting to the air unit and keeping configuration files on it, through the program's own
 ''' CommAir against the stand-in device.
 ''' </summary>
 Public Class DeviceTests
 
-    Private Shared Function CallPrivate(target As Object, name As String) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, Nothing)
-    End Function
-
     <Fact>
     Public Sub ConnectOverWlanShowsTheUnitsVersionAndSerialAndDisconnectClearsThem()
-        Using dev As New StandInDevice
-            dev.SetConnectionSettings()
-            Using form As New frmMain
-                form.Show()
-                Assert.Equal("", CallPrivate(form, "execConnect"))
-                Dim text As String = form.lblLoggerFirmwareVersion.Text
-                Assert.Contains("WLAN Connect", text)
-                Assert.Contains("air Serial No. : " & dev.Serial & vbNewLine, text)
-                Assert.Contains("air Firm : 15.09    Logger Firm : 2.10", text)
-
-                Assert.Equal("", CallPrivate(form, "execDisconnect"))
-                text = form.lblLoggerFirmwareVersion.Text
-                Assert.DoesNotContain(dev.Serial, text)
-                Assert.DoesNotContain("Firm", text)
-                form.Close()
-            End Using
+        Using dev As New StandInDevice, form As frmMain = NewMain(dev)
+            ConnectAndDisconnect(form, dev, "WLAN Connect")
+            form.Close()
         End Using
     End Sub
 

@@ -1,5 +1,3 @@
-Imports FENNORIA.Tests.LogJobTests
-
 ''' <summary>
 ''' Monitoring, one-shot send and the log files on the air unit, through the main window's own code
 ''' against the stand-in device.
@@ -21,21 +19,13 @@ Public Class LogDeviceJobTests
         conf.CANxReceiveACK(0) = LoggingConfiguration.CanAck.ACK_ON
         If configure IsNot Nothing Then configure(conf)
         IO.File.WriteAllText(FENNORIA_Shared.getAZ992AppDataFolder() & "default.lss", conf.getLoggingConfigurationString())
-        dev.SetConnectionSettings()
-        Dim main As New frmMain
-        main.Show()
-        Assert.Equal(conf.getLoggingConfigurationString(), Configuration(main).getLoggingConfigurationString())
-        Invoke(main, "execConnectClick")
-        Assert.True(main.mnuDisconnect.Enabled)
+        Dim main As frmMain = ConnectedMain(dev)
+        Assert.Equal(conf.getLoggingConfigurationString(), LoggingConfigurationOf(main).getLoggingConfigurationString())
         Return main
     End Function
 
-    Private Shared Function Configuration(main As frmMain) As LoggingConfiguration
-        Return CType(main.GetType().GetField("_loggingConf", Members).GetValue(main), LoggingConfiguration)
-    End Function
-
     Private Shared Sub Tick(main As frmMain)
-        Invoke(main, "tmrLogging_Tick", Nothing, EventArgs.Empty)
+        CallPrivate(main, "tmrLogging_Tick", Nothing, EventArgs.Empty)
     End Sub
 
     <Fact>
@@ -50,7 +40,7 @@ Public Class LogDeviceJobTests
                     conf.CANxSendData(0, 0, 0) = &HA5
                     conf.CANxSendData(0, 0, 1) = &H5A
                 End Sub)
-            Invoke(main, "btnLoggingStart_Click", Nothing, EventArgs.Empty)
+            CallPrivate(main, "btnLoggingStart_Click", Nothing, EventArgs.Empty)
             Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
             Assert.Equal("Monitoring", view.Text)
             Assert.True(main.tmrLogging.Enabled)
@@ -58,7 +48,7 @@ Public Class LogDeviceJobTests
             Tick(main)
             Assert.InRange(view.LogLineCount, 4, 6)
 
-            Invoke(main, "mnuLoggingStop_Click", Nothing, EventArgs.Empty)
+            CallPrivate(main, "mnuLoggingStop_Click", Nothing, EventArgs.Empty)
             Tick(main)
             Assert.False(main.tmrLogging.Enabled)
             Assert.True(main.mnuLoggingStart.Enabled)
@@ -79,9 +69,9 @@ Public Class LogDeviceJobTests
                 main.txtOneshotSendID.Text = "1ABCDEF0"
                 main.txtOneshotSendData.Text = "01 2 FF"
                 Assert.False(main.btnOneshotSend.Enabled)
-                Invoke(main, "mnuLoggingStart_Click", Nothing, EventArgs.Empty)
+                CallPrivate(main, "mnuLoggingStart_Click", Nothing, EventArgs.Empty)
                 Assert.True(main.btnOneshotSend.Enabled)
-                Invoke(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
+                CallPrivate(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
                 Tick(main)
                 Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
                 Assert.Equal(1, view.LogLineCount)
@@ -95,15 +85,14 @@ Public Class LogDeviceJobTests
                 main.txtOneshotSendData.Text = "1 2 3 4 5 6 7 8 9"
                 Assert.Equal(Drawing.Color.Pink, main.txtOneshotSendData.BackColor)
                 Assert.False(main.btnOneshotSend.Enabled)
-                Invoke(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
-                Invoke(main, "stopLogging")
+                CallPrivate(main, "btnOneshotSend_Click", Nothing, EventArgs.Empty)
+                CallPrivate(main, "stopLogging")
                 Tick(main)
-                Assert.Equal({"1,X,1ABCDEF0,T,03,01,02,FF,  ,  ,  ,  ,  , "}, Rows(view).Select(Function(r) r.Substring(17)))
+                Assert.Equal({"1,X,1ABCDEF0,T,03,01,02,FF,  ,  ,  ,  ,  , "}, LogRows(view).Select(Function(r) r.Substring(17)))
                 main.Close()
             End Using
             ' The next start shows the values again.
-            Using main As New frmMain
-                main.Show()
+            Using main As frmMain = NewMain()
                 Assert.Equal({"Ch1", "Standard", "7FF", "1 2 3 4 5 6 7 8 9"},
                              {main.cmbOneshotSendChannel.Text, main.cmbOneshotSendIDFormat.Text, main.txtOneshotSendID.Text, main.txtOneshotSendData.Text})
                 main.Close()
@@ -124,17 +113,17 @@ Public Class LogDeviceJobTests
             PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
             PutLog(dev, "LOG_20240116_090000", "20240116_090001.CSV")
             Dim tree As TreeView = Nothing
-            WithModal(Sub() Invoke(main, "mnuOpenLogFileFromAir_Click", Nothing, EventArgs.Empty),
+            WithModal(Sub() CallPrivate(main, "mnuOpenLogFileFromAir_Click", Nothing, EventArgs.Empty),
                       handle:=Sub(f)
                                   tree = CType(f, frmOpenLogFile).tvOpenLogFileOne
                                   Dim file As TreeNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(p) p.Nodes.Cast(Of TreeNode)) _
                                       .Single(Function(n) n.Text = "LOG_20240116_090000").Nodes(0)
                                   tree.SelectedNode = file
-                                  Invoke(f, "execOpenLogFile")
+                                  CallPrivate(f, "execOpenLogFile")
                               End Sub)
             Dim view As frmLogView = CType(main.ActiveMdiChild, frmLogView)
             Assert.Equal("LOG_20240116_090000\20240116_090001.CSV", view.Text)
-            Assert.Equal(LogText.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Skip(4), Rows(view))
+            Assert.Equal(LogText.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Skip(4), LogRows(view))
             Assert.StartsWith("2024/1/15 10:30:00" & vbCrLf & "CAN1,500Kbps,85%", view.Configration)
             main.Close()
         End Using
@@ -145,18 +134,18 @@ Public Class LogDeviceJobTests
         Using dev As New StandInDevice, main As frmMain = Connected(dev)
             PutLog(dev, "LOG_20240115_103000", "20240115_103001.CSV")
             PutLog(dev, "LOG_20240115_103000", "20240115_103502.CSV")
-            Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+            Dim folder As String = NewTempPath()
             Directory.CreateDirectory(folder)
             IO.File.WriteAllText(Path.Combine(folder, "20240115_103001.CSV"), "old")
             FENNORIA_Shared.setDefaultDir(folder)
             ' Both files of the folder; the folder dialog is accepted as it opens (on the last folder used).
             Dim asked As List(Of String) = WithModal(
-                Sub() Invoke(main, "mnuUploadLogFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes,
+                Sub() CallPrivate(main, "mnuUploadLogFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes,
                 Sub(f)
                     If TypeOf f Is frmOpenLogFile Then
                         Dim tree As TreeView = CType(f, frmOpenLogFile).tvOpenLogFileOne
                         tree.SelectedNode = tree.Nodes(0).Nodes(0).Nodes(0)
-                        Invoke(f, "execOpenLogFile")
+                        CallPrivate(f, "execOpenLogFile")
                     Else
                         f.DialogResult = DialogResult.OK
                     End If
@@ -175,12 +164,12 @@ Public Class LogDeviceJobTests
             PutLog(dev, "LOG_20240115_103000", "20240115_103502.CSV")
             PutLog(dev, "LOG_20240116_090000", "20240116_090001.CSV")
             Dim left As New List(Of String)
-            WithModal(Sub() Invoke(main, "mnuPurgeLogFileOneFile_Click", Nothing, EventArgs.Empty),
+            WithModal(Sub() CallPrivate(main, "mnuPurgeLogFileOneFile_Click", Nothing, EventArgs.Empty),
                       handle:=Sub(f)
                                   Dim tree As TreeView = CType(f, frmPurgeLogFile).tvPurgeLogFile
                                   tree.Nodes(0).Nodes(0).Nodes(1).Checked = True
                                   tree.Nodes(0).Nodes(1).Checked = True
-                                  Invoke(f, "execPurgeLogFile")
+                                  CallPrivate(f, "execPurgeLogFile")
                                   ' The dialog stays open with the list read again.
                                   For Each folder As TreeNode In tree.Nodes(0).Nodes
                                       left.AddRange(folder.Nodes.Cast(Of TreeNode).Select(Function(n) folder.Text & "\" & n.Text))
@@ -190,7 +179,7 @@ Public Class LogDeviceJobTests
             Assert.Equal({"LOG_20240115_103000\20240115_103001.CSV"}, left)
 
             Assert.Equal({"Do you really want to purge all log files ?"},
-                         WithModal(Sub() Invoke(main, "mnuPurgeAllLogFileAllFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes))
+                         WithModal(Sub() CallPrivate(main, "mnuPurgeAllLogFileAllFiles_Click", Nothing, EventArgs.Empty), DialogResult.Yes))
             Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(dev.DataFolder, "log")))
             main.Close()
         End Using

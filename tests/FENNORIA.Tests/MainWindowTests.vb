@@ -5,9 +5,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub MainWindowIsCreatedAndLoaded()
-        Using form As New frmMain
-            form.Show()
-            Application.DoEvents()
+        Using form As frmMain = NewMain()
             Assert.True(form.Visible)
             Assert.StartsWith("FENNORIA NETIMPRESS air Logger Version", form.Text)
             Assert.True(form.mnuFileMenu.Enabled)

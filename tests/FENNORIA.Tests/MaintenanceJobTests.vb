@@ -1,78 +1,10 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Maintenance, Help and File > Exit jobs, run from their menu items of the main window.
 ''' </summary>
 Public Class MaintenanceJobTests
 
-    Private Const NonPublic As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
-    Private Shared Function Field(obj As Object, name As String) As Object
-        Dim t As Type = obj.GetType()
-        Do Until t Is Nothing OrElse t.GetField(name, NonPublic Or BindingFlags.DeclaredOnly) IsNot Nothing
-            t = t.BaseType
-        Loop
-        Return t.GetField(name, NonPublic Or BindingFlags.DeclaredOnly).GetValue(obj)
-    End Function
-
-    ''' <summary>
-    ''' Answers the modal dialogs a job opens, from a timer that ticks inside their message loops:
-    ''' a file dialog gets the next name of Files, a message box is noted in Messages and closed,
-    ''' any other dialog is handed to OtherDialog.
-    ''' </summary>
-    Private Class DialogAnswers
-        Implements IDisposable
-        Public ReadOnly Files As New Queue(Of String)
-        Public ReadOnly Messages As New List(Of String)
-        Public OtherDialog As Action(Of Form)
-        Private ReadOnly _timer As New Timer With {.Interval = 50}
-        Private ReadOnly _answered As New HashSet(Of Form)
-
-        Public Sub New(ParamArray files As String())
-            For Each f As String In files
-                Me.Files.Enqueue(f)
-            Next
-            AddHandler _timer.Tick, AddressOf Answer
-            _timer.Start()
-        End Sub
-
-        Private Sub Answer(sender As Object, e As EventArgs)
-            ' A dialog is answered once each time it is shown (file dialogs are shown again and
-            ' again), from the message loop: a tick handler that opens another dialog would stop
-            ' the timer until it returns.
-            Dim shown As Form() = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToArray()
-            _answered.IntersectWith(shown)
-            For Each f As Form In shown
-                If Not _answered.Add(f) Then Continue For
-                Select Case f.GetType().Name
-                    Case "DialogForm"
-                        Dim dlg As Object = Field(f, "owner")
-                        CType(Field(dlg, "fileNameComboBox"), ComboBox).Text = Files.Dequeue()
-                        f.BeginInvoke(New Action(AddressOf CType(Field(dlg, "openSaveButton"), Button).PerformClick))
-                    Case "MessageBoxForm"
-                        Messages.Add(CStr(Field(f, "msgbox_text")))
-                        f.BeginInvoke(New Action(AddressOf CType(Field(f, "buttons"), Button())(0).PerformClick))
-                    Case Else
-                        Dim dialog As Form = f
-                        If OtherDialog IsNot Nothing AndAlso f.Modal Then f.BeginInvoke(New Action(Sub() OtherDialog(dialog)))
-                End Select
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Dispose()
-        End Sub
-    End Class
-
-    Private Shared Function NewMain() As frmMain
-        Dim form As New frmMain
-        form.Show()
-        Application.DoEvents()
-        Return form
-    End Function
-
     Private Shared Function TempFile(name As String, size As Integer) As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "maint" & Guid.NewGuid().ToString("N"))
+        Dim dir As String = NewTempPath()
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, name)
         Dim data(size - 1) As Byte
@@ -84,7 +16,7 @@ Public Class MaintenanceJobTests
     End Function
 
     Private Shared Function Connected(form As frmMain) As Boolean
-        Return Field(form, "_commState").ToString() = "CONNECT" AndAlso form.lblLoggerFirmwareVersion.Text.Contains("WLAN Connect")
+        Return GetField(form, "_commState").ToString() = "CONNECT" AndAlso form.lblLoggerFirmwareVersion.Text.Contains("WLAN Connect")
     End Function
 
     Private Shared Function Stored(folder As String) As String()
@@ -96,26 +28,30 @@ Public Class MaintenanceJobTests
         Dim lic1 As String = TempFile("LIC0001.ALC", 100), lic2 As String = TempFile("LIC0002.ALC", 200)
         Dim txt As String = Path.Combine(Path.GetDirectoryName(lic1), "licenses.txt")
         Dim listed As String() = Nothing
-        Using dev As New StandInDevice, answers As New DialogAnswers(lic1, lic2, txt)
-            dev.SetConnectionSettings()
-            Using main As frmMain = NewMain()
+        Using dev As New StandInDevice, answers As New ModalAnswers()
+            Using main As frmMain = NewMain(dev)
                 ' Not connected: the program connects for the job alone and disconnects again.
-                main.mnuAddLoggerLicense.PerformClick()
+                answers.Run(Sub() main.mnuAddLoggerLicense.PerformClick(), Sub(f) ChooseFile(main.dlgFileOpen, lic1))
                 Assert.False(Connected(main))
                 Assert.False(main.mnuReadLoggerLicense.Enabled)
                 ' Connected: the session is taken down and opened again.
                 main.btnConnect.PerformClick()
-                main.mnuAddLoggerLicense.PerformClick()
+                answers.Run(Sub() main.mnuAddLoggerLicense.PerformClick(), Sub(f) ChooseFile(main.dlgFileOpen, lic2))
                 Assert.True(Connected(main))
                 Assert.Equal({"LIC0001.ALC=100", "LIC0002.ALC=200"}, Stored(Path.Combine(dev.DataFolder, "license")))
 
-                answers.OtherDialog = Sub(dlg)
-                                          Dim read As frmReadLoggerLicense = dlg
-                                          listed = read.lstReadLoggerLicense.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "," & i.SubItems(1).Text).ToArray()
-                                          read.btnReadLoggerLicenseSaveTextfile.PerformClick()
-                                          read.btnReadLoggerLicenseOK.PerformClick()
-                                      End Sub
-                main.mnuReadLoggerLicense.PerformClick()
+                Dim read As frmReadLoggerLicense = Nothing
+                answers.Run(Sub() main.mnuReadLoggerLicense.PerformClick(),
+                            Sub(f)
+                                If TypeOf f Is frmReadLoggerLicense Then
+                                    read = f
+                                    listed = read.lstReadLoggerLicense.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "," & i.SubItems(1).Text).ToArray()
+                                    read.btnReadLoggerLicenseSaveTextfile.PerformClick()
+                                    read.btnReadLoggerLicenseOK.PerformClick()
+                                Else
+                                    ChooseFile(read.dlgSaveLicense, txt)
+                                End If
+                            End Sub)
                 main.Close()
             End Using
             Assert.Equal({"Add Logger License Finish.", "Add Logger License Finish."}, answers.Messages)
@@ -130,12 +66,11 @@ Public Class MaintenanceJobTests
     <Fact>
     Public Sub LoggerFirmwareReachesTheLoggerAndTheSessionIsOpenedAgain()
         Dim lgf As String = TempFile("LOGGER.LGF", 70000)
-        Using dev As New StandInDevice, answers As New DialogAnswers(lgf)
-            dev.SetConnectionSettings()
-            Using main As frmMain = NewMain()
+        Using dev As New StandInDevice, answers As New ModalAnswers()
+            Using main As frmMain = NewMain(dev)
                 main.btnConnect.PerformClick()
                 Dim sw As Stopwatch = Stopwatch.StartNew()
-                main.mnuUpdateLoggerFirmware.PerformClick()
+                answers.Run(Sub() main.mnuUpdateLoggerFirmware.PerformClick(), Sub(f) ChooseFile(main.dlgFileOpen, lgf))
                 Assert.InRange(sw.ElapsedMilliseconds, 10000, 20000)
                 Assert.True(Connected(main))
                 main.Close()
@@ -148,10 +83,9 @@ Public Class MaintenanceJobTests
     <Fact>
     Public Sub AirFirmwareIsTakenFromTheRootWhichIsPurgedAfterwards()
         Dim apd As String = TempFile("AIR.APD", 50000)
-        Using dev As New StandInDevice, answers As New DialogAnswers(apd)
-            dev.SetConnectionSettings()
-            Using main As frmMain = NewMain()
-                main.mnuUpdateAirFirmware.PerformClick()
+        Using dev As New StandInDevice, answers As New ModalAnswers()
+            Using main As frmMain = NewMain(dev)
+                answers.Run(Sub() main.mnuUpdateAirFirmware.PerformClick(), Sub(f) ChooseFile(main.dlgFileOpen, apd))
                 Assert.False(Connected(main))
                 Assert.True(main.btnConnect.Enabled)
                 main.Close()
@@ -166,10 +100,9 @@ Public Class MaintenanceJobTests
     Public Sub ErrorTextFromTheDeviceIsShownAndTheTemporaryConnectionClosed()
         ' The unit refuses a name with ":" in it and answers "303:Illegal File Name.%".
         Dim bad As String = TempFile("LIC:1.ALC", 10)
-        Using dev As New StandInDevice, answers As New DialogAnswers(bad)
-            dev.SetConnectionSettings()
-            Using main As frmMain = NewMain()
-                main.mnuAddLoggerLicense.PerformClick()
+        Using dev As New StandInDevice, answers As New ModalAnswers()
+            Using main As frmMain = NewMain(dev)
+                answers.Run(Sub() main.mnuAddLoggerLicense.PerformClick(), Sub(f) ChooseFile(main.dlgFileOpen, bad))
                 Assert.Equal({"303:Illegal File Name."}, answers.Messages)
                 Assert.Empty(Stored(Path.Combine(dev.DataFolder, "license")))
                 ' The unit serves one connection at a time: connecting again works only if the
@@ -190,10 +123,7 @@ Public Class MaintenanceJobTests
                              New With {.Menu = form.mnuUpdateAirFirmware, .Ext = ".APD"}}
                 Dim file As String = Path.Combine(big, "BIG" & job.Ext)
                 IO.File.WriteAllBytes(file, New Byte(4 * 1024 * 1024) {})
-                Using answers As New DialogAnswers(file)
-                    job.Menu.PerformClick()
-                    Assert.Equal({"152:File Size Error."}, answers.Messages)
-                End Using
+                Assert.Equal({"152:File Size Error."}, WithModal(Sub() job.Menu.PerformClick(), handle:=Sub(f) ChooseFile(form.dlgFileOpen, file)))
             Next
             Assert.True(form.mnuAddLoggerLicense.Enabled)
             Assert.False(form.mnuReadLoggerLicense.Enabled)
@@ -205,12 +135,12 @@ Public Class MaintenanceJobTests
     Public Sub VersionShowsTheProgramsFileVersion()
         Dim fvi As FileVersionInfo = FileVersionInfo.GetVersionInfo(GetType(frmMain).Assembly.Location)
         Dim shown As String = Nothing
-        Using form As frmMain = NewMain(), answers As New DialogAnswers()
-            answers.OtherDialog = Sub(dlg)
-                                      shown = CType(dlg, frmVersion).lblAZ992Version.Text
-                                      CType(dlg, frmVersion).btnAZ992VersionOK.PerformClick()
-                                  End Sub
-            form.mnuVersion.PerformClick()
+        Using form As frmMain = NewMain()
+            WithModal(Sub() form.mnuVersion.PerformClick(),
+                      handle:=Sub(dlg As frmVersion)
+                                  shown = dlg.lblAZ992Version.Text
+                                  dlg.btnAZ992VersionOK.PerformClick()
+                              End Sub)
             form.Close()
         End Using
         Assert.StartsWith(String.Format("FENNORIA NETIMPRESS air Logger Version {0}.{1:00}", fvi.FileMajorPart, fvi.FileMinorPart) & vbCrLf, shown)
@@ -247,21 +177,20 @@ Public Class MaintenanceJobTests
         Dim filterText As String
         Dim seen As New StringWriter
         Using dev As New StandInDevice
-            dev.SetConnectionSettings()
-            CType(Field(dev, "_server"), AirDevice.AirDeviceServer).Log = TextWriter.Synchronized(seen)
-            Using form As frmMain = NewMain()
+            CType(GetField(dev, "_server"), AirDevice.AirDeviceServer).Log = TextWriter.Synchronized(seen)
+            Using form As frmMain = NewMain(dev)
                 form.btnConnect.PerformClick()
                 Assert.True(Connected(form))
                 form.cmbOneshotSendChannel.SelectedIndex = 1
                 form.cmbOneshotSendIDFormat.SelectedIndex = 1
                 form.txtOneshotSendID.Text = "1ABCDEF0"
                 form.txtOneshotSendData.Text = "11 22 33"
-                Dim conf As LoggingConfiguration = Field(form, "_loggingConf")
+                Dim conf As LoggingConfiguration = LoggingConfigurationOf(form)
                 conf.CANxEnable(1) = LoggingConfiguration.En_Dis.ENABLE
                 conf.CANxBaudrate(1) = LoggingConfiguration.CanBaud.BAUD250K
                 conf.SleepTime = 600
                 confText = conf.getLoggingConfigurationString()
-                Dim filter As ViewFilter = Field(form, "_viewFilter")
+                Dim filter As ViewFilter = GetField(form, "_viewFilter")
                 filter.ViewFilterShowHide = ViewFilter.ShowHide.HIDE
                 filter(0) = ViewFilter.En_Dis.ENABLE
                 filter.ViewFilterCanID(0) = &H123
@@ -282,8 +211,8 @@ Public Class MaintenanceJobTests
             Assert.Equal(1, form.cmbOneshotSendIDFormat.SelectedIndex)
             Assert.Equal("1ABCDEF0", form.txtOneshotSendID.Text)
             Assert.Equal("11 22 33", form.txtOneshotSendData.Text)
-            Assert.Equal(confText, CType(Field(form, "_loggingConf"), LoggingConfiguration).getLoggingConfigurationString())
-            Assert.Equal(filterText, CType(Field(form, "_viewFilter"), ViewFilter).getViewFilterString())
+            Assert.Equal(confText, LoggingConfigurationOf(form).getLoggingConfigurationString())
+            Assert.Equal(filterText, CType(GetField(form, "_viewFilter"), ViewFilter).getViewFilterString())
             form.Close()
         End Using
     End Sub

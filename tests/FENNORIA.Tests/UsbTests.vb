@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The USB path: CommAir -> CommUSB -> FieldProgramer.libProgrammerUSB -> libusb-1.0, here the
 ''' stand-in of stubs/libusb-1.0.c (found first through LD_LIBRARY_PATH, see test.sh), which carries
@@ -8,33 +6,17 @@ Imports System.Reflection
 Public Class UsbTests
     Implements IDisposable
 
-    Private ReadOnly _messages As New List(Of String)
-    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    ' A failing step shows a message box: answer it, keep its text, so the test fails instead of waiting.
+    Private ReadOnly _answers As New ModalAnswers()
 
     Public Sub New()
-        ' A failing step shows a message box: answer it, keep its text, so the test fails instead of waiting.
-        AddHandler _timer.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso f.Tag Is Nothing Then
-                        f.Tag = "answered"
-                        _messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                        f.DialogResult = DialogResult.OK
-                    End If
-                Next
-            End Sub
-        _timer.Start()
         FENNORIA_Shared.setConnectionITFType("0")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        _timer.Dispose()
+        _answers.Dispose()
         Environment.SetEnvironmentVariable("FENNORIA_AIR_PORT", Nothing)
     End Sub
-
-    Private Shared Function CallPrivate(target As Object, name As String) As Object
-        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, Nothing)
-    End Function
 
     Private Shared Sub UseDevice(dev As StandInDevice)
         Environment.SetEnvironmentVariable("FENNORIA_AIR_PORT", dev.Port.ToString())
@@ -42,17 +24,10 @@ Public Class UsbTests
 
     <Fact>
     Public Sub ConnectOverUsbShowsVersionAndSerialAndDisconnectsAndReconnects()
-        Using dev As New StandInDevice, form As New frmMain
+        Using dev As New StandInDevice, form As frmMain = NewMain()
             UseDevice(dev)
-            form.Show()
             For i As Integer = 1 To 2
-                Assert.Equal("", CallPrivate(form, "execConnect"))
-                Dim text As String = form.lblLoggerFirmwareVersion.Text
-                Assert.Contains("USB Connect", text)
-                Assert.Contains("air Serial No. : " & dev.Serial & vbNewLine, text)
-                Assert.Contains("air Firm : 15.09    Logger Firm : 2.10", text)
-                Assert.Equal("", CallPrivate(form, "execDisconnect"))
-                Assert.DoesNotContain("Firm", form.lblLoggerFirmwareVersion.Text)
+                ConnectAndDisconnect(form, dev, "USB Connect")
             Next
             form.Close()
         End Using
@@ -97,7 +72,7 @@ Public Class UsbTests
                 CallPrivate(form, "loadConfigFileList")
                 Assert.Equal("CONF1.LSS", form.lstLoadConfigurationFile.SelectedItem)
                 CallPrivate(form, "execLoadConfig")
-                Assert.Empty(_messages)
+                Assert.Empty(_answers.Messages)
                 Assert.Equal(DialogResult.OK, form.DialogResult)
             End Using
             Assert.Equal(text, loaded.getLoggingConfigurationString())
