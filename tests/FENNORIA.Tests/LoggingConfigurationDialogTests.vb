@@ -39,4 +39,37 @@ Public Class LoggingConfigurationDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ATickedFirstRowStaysTickedWhenTheCurrentCellMoves()
+        ' Under Mono a check box cell that becomes current without a click began editing with False.
+        File.Delete(FENNORIA_Shared.getAZ992AppDataFolder() & "default.yvf")
+        Using main As frmMain = NewMain()
+            Assert.Empty(WithModal(Sub() CallPrivate(main, "execLoggingConfiguration"),
+                handle:=Sub(f)
+                            Dim dlg As frmLoggingConfiguration = CType(f, frmLoggingConfiguration)
+                            dlg.lstLoggingConfigurationMenu.SelectedIndex = 1
+                            CallPrivate(dlg, "btnLoggingConfigurationCAN1ReceiveFilterAdd_Click", Nothing, EventArgs.Empty)
+                            Dim row As DataGridViewRow = dlg.dgvLoggingConfigurationCAN1ReceiveFilter.Rows(0)
+                            row.Cells(3).Value = "123"
+                            row.Cells(4).Value = "7F0"
+                            dlg.dgvLoggingConfigurationCAN1ReceiveFilter.CurrentCell = row.Cells(3)
+                            CallPrivate(dlg, "btnLoggingConfigurationSet_Click", Nothing, EventArgs.Empty)
+                        End Sub))
+            Assert.Equal(LoggingConfiguration.En_Dis.ENABLE, LoggingConfigurationOf(main).CANxReceiveFilterItemEnable(0, 0))
+
+            Assert.Empty(WithModal(Sub() CallPrivate(main, "mnuViewFilter_Click", Nothing, EventArgs.Empty),
+                handle:=Sub(f)
+                            Dim dlg As frmViewFilter = CType(f, frmViewFilter)
+                            dlg.btnViewFilterAddFilter.PerformClick()
+                            Dim row As DataGridViewRow = dlg.dgvViewFilter.Rows(0)
+                            row.Cells(3).Value = "123"
+                            row.Cells(4).Value = "000"
+                            dlg.dgvViewFilter.CurrentCell = row.Cells(3)
+                            dlg.btnViewFilterOK.PerformClick()
+                        End Sub))
+            Assert.Equal(ViewFilter.En_Dis.ENABLE, CType(GetField(main, "_viewFilter"), ViewFilter).ViewFilterItemEnable(0))
+            main.Close()
+        End Using
+    End Sub
+
 End Class
