@@ -994,9 +994,8 @@ Public Class CommAir
         i = 0
         ' ABNORMAL stays in place if a read fails or the three bytes match no known response.
         commandStatus = AZ992CommandReceive.ABNORMAL
-        ' On USB the requested size is ignored, so one read can return more than three bytes.
-        ' Bytes past the three-byte response are handed back in bytDat, so the length stage
-        ' starts from them instead of losing them.
+        ' Should a read return more than asked, the bytes past the three-byte response are handed
+        ' back in bytDat, so the length stage starts from them instead of losing them.
         Do While i < SIZE_RESPONSE
             intLen = (SIZE_RESPONSE - i)
             strReturn = ReceiveData(bytBuff, intLen, intReceivedLen)
@@ -1546,8 +1545,7 @@ Public Class CommAir
         If strReturn.Length = 0 Then
             ' Each character is sent alone and its echo must arrive before the next one.
             ' Expected echo: one byte for a plain character, CR then LF for CR, and four bytes
-            ' for Chr(24) or Chr(27), of which only the first is compared. On USB the expected
-            ' size is not passed on.
+            ' for Chr(24) or Chr(27), of which only the first is compared.
             For i = 0 To strCmd.Length - 1
                 strChar = strCmd.Substring(i, 1)
                 strReturn = SendData(strChar)

@@ -1333,7 +1333,8 @@ Public Class frmLogView
             addLogData_FilterView(lstCheckedData)
         End If
 
-
+        ' The row count may stay the same, which redraws nothing.
+        lstLogView.Invalidate()
     End Sub
 
     ''' <summary>
