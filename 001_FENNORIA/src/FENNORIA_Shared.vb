@@ -47,6 +47,22 @@ Public Class FENNORIA_Shared
         checkHexCharOrBackSpace = retChr
     End Function
 
+    ''' <summary>
+    ''' Under Mono a check box cell that becomes current without a click (at Rows.Add, or when the
+    ''' grid gets focus) begins editing with False and writes it back when left. The edit starts
+    ''' from the cell's own value, and is cancelled while the row being added holds no value yet.
+    ''' </summary>
+    Public Shared Sub beginCheckBoxEdit(ByVal dgv As DataGridView, ByVal e As DataGridViewCellCancelEventArgs)
+        Dim cell As DataGridViewCell = dgv.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        If TypeOf cell Is DataGridViewCheckBoxCell Then
+            If TypeOf cell.Value Is Boolean Then
+                CType(cell, IDataGridViewEditingCell).EditingCellFormattedValue = cell.Value
+            Else
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+
     ''---------------------------------------------------------------------------------
     '　概要：AZ992の一時ファイル用ディレクトリ名の返却
     '　備考：Temporary InternetをTempに修正（2009/04/22）

@@ -316,19 +316,10 @@ Partial Public Class frmLoggingConfiguration
     End Sub
 
     ''' <summary>
-    ''' Under Mono a check box cell that becomes current without a click (at Rows.Add, or when the
-    ''' grid gets focus) begins editing with False and writes it back when left. The edit starts
-    ''' from the cell's own value, and is cancelled while the row being added holds no value yet.
+    ''' Check box cells of the Enable column keep their value under Mono (see beginCheckBoxEdit).
     ''' </summary>
     Private Sub dgvCheckBoxBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvLoggingConfigurationCAN1ReceiveFilter.CellBeginEdit, dgvLoggingConfigurationCAN1Send.CellBeginEdit, dgvLoggingConfigurationCAN2ReceiveFilter.CellBeginEdit, dgvLoggingConfigurationCAN2Send.CellBeginEdit
-        Dim cell As DataGridViewCell = CType(sender, DataGridView).Rows(e.RowIndex).Cells(e.ColumnIndex)
-        If TypeOf cell Is DataGridViewCheckBoxCell Then
-            If TypeOf cell.Value Is Boolean Then
-                CType(cell, IDataGridViewEditingCell).EditingCellFormattedValue = cell.Value
-            Else
-                e.Cancel = True
-            End If
-        End If
+        beginCheckBoxEdit(CType(sender, DataGridView), e)
     End Sub
 
     ''' <summary>

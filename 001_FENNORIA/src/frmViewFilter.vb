@@ -71,19 +71,10 @@ Public Class frmViewFilter
     End Sub
 
     ''' <summary>
-    ''' Under Mono a check box cell that becomes current without a click (at Rows.Add, or when the
-    ''' grid gets focus) begins editing with False and writes it back when left. The edit starts
-    ''' from the cell's own value, and is cancelled while the row being added holds no value yet.
+    ''' Check box cells of the Enable column keep their value under Mono (see beginCheckBoxEdit).
     ''' </summary>
     Private Sub dgvViewFilter_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvViewFilter.CellBeginEdit
-        Dim cell As DataGridViewCell = dgvViewFilter.Rows(e.RowIndex).Cells(e.ColumnIndex)
-        If TypeOf cell Is DataGridViewCheckBoxCell Then
-            If TypeOf cell.Value Is Boolean Then
-                CType(cell, IDataGridViewEditingCell).EditingCellFormattedValue = cell.Value
-            Else
-                e.Cancel = True
-            End If
-        End If
+        beginCheckBoxEdit(dgvViewFilter, e)
     End Sub
 
     Private Sub btnViewFilterOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewFilterOK.Click
