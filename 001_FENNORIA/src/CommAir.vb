@@ -658,9 +658,8 @@ Public Class CommAir
     Public Function CmdTypeB(ByVal strCmd As String, _
                           ByVal strData As String) As String
         ' Type B sends the command and waits for ACK, then sends "DAT", a four-byte length,
-        ' the payload, and waits for a final ACK or ERR. The length sent is strData.Length in
-        ' characters, while the payload is encoded with Encoding.Default. The two match only
-        ' when every character encodes to one byte.
+        ' the payload, and waits for a final ACK or ERR. The length sent is the byte count of
+        ' the payload as encoded with Encoding.Default.
         Dim strReturn As String = ""
         Dim commandStatus As AZ992CommandReceive
 
@@ -677,7 +676,7 @@ Public Class CommAir
 
         '   length(strData)をSendする
         If strReturn.Length = 0 Then
-            strReturn = SendData(strData.Length)
+            strReturn = SendData(System.Text.Encoding.Default.GetByteCount(strData))
         End If
 
         '   data(strData)をSendする

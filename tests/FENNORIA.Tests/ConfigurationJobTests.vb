@@ -157,6 +157,15 @@ Public Class ConfigurationJobTests
                     End Sub)
             Next
             Assert.Equal("job6.LSS", shown)
+
+            ' A name that takes more bytes than characters reaches the unit whole.
+            Dim longer As String = "j" & ChrW(&HF6) & "b7.LSS"
+            _answers.Run(Sub() CallPrivate(main, "execSaveConfigurationFileToAir"),
+                Sub(dlg As frmSaveConfigurationFile)
+                    dlg.txtSaveConfigurationFileName.Text = longer
+                    dlg.btnSaveConfigurationFileSave.PerformClick()
+                End Sub)
+            Assert.True(File.Exists(Path.Combine(dev.DataFolder, "config", longer)))
             Assert.Equal({"Over Write ?"}, _answers.Messages)
             main.Close()
         End Using
