@@ -325,7 +325,7 @@ Public Class CommUSB
     Private Sub StringToIntptr(ByVal s As String)
         Dim ab As Byte() = enc.GetBytes(s)
 
-        Marshal.Copy(ab, 0, ipBuff, ab.Length)
+        Marshal.Copy(ab, 0, ipBuff, Math.Min(ab.Length, 4194304))
 
     End Sub
 
@@ -343,7 +343,7 @@ Public Class CommUSB
     ''' </summary>
     ''' <param name="bytearray">byte配列</param>
     Private Sub BytearrayToIntPtr(ByVal bytearray As Byte())
-        Marshal.Copy(bytearray, 0, ipBuff, bytearray.Length)
+        Marshal.Copy(bytearray, 0, ipBuff, Math.Min(bytearray.Length, 4194304))
     End Sub
 
     ''' <summary>
@@ -383,6 +383,9 @@ Public Class CommUSB
         ' method may be called.
         If Not Me.disposedValue Then
             If disposing Then
+                If _blnUsbOpen Then
+                    USB_CloseDevice()
+                End If
                 ' バッファを解放します
                 System.Runtime.InteropServices.Marshal.FreeCoTaskMem(ipBuff)
             End If
