@@ -227,10 +227,10 @@ Public Class CommWLAN
             If IsNothing(_TcpClient) = False Then
                 If (_TcpClient.Connected = True) Then
                     ' The stream is closed before the client. A client that is no longer connected
-                    ' is just dropped.
+                    ' is closed without its stream.
                     _TcpClient.GetStream.Close()
-                    _TcpClient.Close()
                 End If
+                _TcpClient.Close()
                 _TcpClient = Nothing
             End If
             _ConnectHost = ""
@@ -316,7 +316,7 @@ Public Class CommWLAN
         End If
 
         Try
-            If _CtlState <> sckConnected Then Status = "204:Disconnected."
+            If _CtlState <> sckConnected Then Return "204:Disconnected."
 
             RecvLengthTotal = 0
             Watch = New Stopwatch()
@@ -337,7 +337,7 @@ Public Class CommWLAN
 
                     '要求受信サイズがこの時点で不明
                     If intSizeToReceive = 0 Then
-                        intSizeToReceive = RecvStatus
+                        intSizeToReceive = Math.Min(RecvStatus, bytData.Length)
                     End If
 
                     ' 1越え、足りない時
