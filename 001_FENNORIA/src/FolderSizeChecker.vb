@@ -39,7 +39,7 @@ Public Class FolderSizeChecker
     ''' </summary>
     ''' <returns>フォルダサイズ(取得失敗時は-1)</returns>
     Public Function getSize() As Long
-        Return _lngSize
+        Return Interlocked.Read(_lngSize)
     End Function
 
     ''' <summary>
@@ -58,9 +58,9 @@ Public Class FolderSizeChecker
                 Try
                     ' フォルダが無い場合は作成する
                     dirInfo.Create()
-                    _lngSize = getDirectorySize(dirInfo)
+                    Interlocked.Exchange(_lngSize, getDirectorySize(dirInfo))
                 Catch ex As Exception
-                    _lngSize = -1
+                    Interlocked.Exchange(_lngSize, -1L)
                 End Try
                 sw.Stop()
                 lngElapsed = sw.ElapsedMilliseconds
