@@ -277,7 +277,7 @@ Public Class LogData
             lstViewItem.SubItems.Add(strID)
             lstViewItem.SubItems.Add(strTxRx)
             lstViewItem.SubItems.Add(strLength)
-            For i As Integer = 0 To Me.DLC - 1
+            For i As Integer = 0 To Math.Min(Me.DLC, 8) - 1
                 lstViewItem.SubItems.Add(strDataByte(i))
             Next
             ' Pads the unused data columns with blanks, so a DLC of 3 gives 3 byte columns and 5
