@@ -1057,7 +1057,7 @@ Public Class LoggingConfiguration
                             If CANxReceiveFilterCanIDMask(intChannel, intCanItem) >= 0 Then
                                 strBuffer.AppendLine(String.Format("{0:X8}", CANxReceiveFilterCanIDMask(intChannel, intCanItem)))
                             Else
-                                strBuffer.AppendLine(",")
+                                strBuffer.AppendLine()
                             End If
                         End If
                     End If
