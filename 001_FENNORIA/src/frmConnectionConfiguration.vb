@@ -194,6 +194,9 @@ Public Class frmConnectionConfiguration
         If strMessage.Length = 0 Then
             If txtConnectionConfigurationPortNum.Text.Length = 0 Then
                 strMessage = "160:WLAN Input Error."
+            ElseIf txtConnectionConfigurationPortNum.Text.TrimStart("0"c).Length = 0 OrElse _
+                txtConnectionConfigurationPortNum.Text.TrimStart("0"c).Length > 4 Then
+                strMessage = "160:WLAN Input Error."
             End If
         End If
         Return strMessage
