@@ -567,7 +567,11 @@ Public Class frmLogView
         End If
 
         If Me.ViewFilterEnable Then
-            lstLogView.VirtualListSize = _receiveLogDataWithViewFilter.Count
+            If _viewMode = windowViewMode.MONITOR Then
+                lstLogView.VirtualListSize = _receiveLogDataWithViewFilter.Count
+            Else
+                lstLogView.VirtualListSize = _intLogCountWithViewFilter
+            End If
         End If
     End Sub
 
