@@ -525,14 +525,13 @@ Partial Public Class frmLoggingConfiguration
                             Case STR_125K
                                 sendcnt = dgvLoggingConfigurationCAN1Send.RowCount
                             Case STR_250K
-                                ' "/" divides as floating point and CInt rounds halves to the even
-                                ' integer, so RowCount 2, 4, 6 and 8 give minimums 1, 3, 3 and 5.
-                                ' The step is not a plain ceiling of RowCount / 2.
-                                sendcnt = CInt((dgvLoggingConfigurationCAN1Send.RowCount - 1) / 2) + 1
+                                ' "\" divides as integers, so the minimum is the ceiling of
+                                ' RowCount / 2: RowCount 2, 4, 6 and 8 give 1, 2, 3 and 4.
+                                sendcnt = (dgvLoggingConfigurationCAN1Send.RowCount - 1) \ 2 + 1
                             Case STR_500K
-                                ' The same rounding applies with a divisor of 4: RowCount 3 gives
-                                ' 1, 7 gives 3 and 11 gives 3.
-                                sendcnt = CInt((dgvLoggingConfigurationCAN1Send.RowCount - 1) / 4) + 1
+                                ' The same ceiling applies with a divisor of 4: RowCount 3 gives
+                                ' 1, 7 gives 2 and 11 gives 3.
+                                sendcnt = (dgvLoggingConfigurationCAN1Send.RowCount - 1) \ 4 + 1
                             Case Else
                                 sendcnt = 1
                         End Select
