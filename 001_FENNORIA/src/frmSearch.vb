@@ -247,14 +247,18 @@ Public Class frmSearch
                 ' 2047 = 0x7FF, the largest 11-bit standard ID. The mask is held to the same
                 ' limit.
                 If (_tempSearch.CanID > 2047 _
-                    OrElse _tempSearch.CanIDMask > 2047) Then
+                    OrElse _tempSearch.CanIDMask > 2047 _
+                    OrElse _tempSearch.CanID < 0 _
+                    OrElse _tempSearch.CanIDMask < 0) Then
                     s = "120:Search Item Input Error."
                 End If
             Else
                 ' 536870911 = 0x1FFFFFFF, the largest 29-bit extended ID. The format "Any" also
                 ' uses this limit.
                 If (_tempSearch.CanID > 536870911 _
-                    OrElse _tempSearch.CanIDMask > 536870911) Then
+                    OrElse _tempSearch.CanIDMask > 536870911 _
+                    OrElse _tempSearch.CanID < 0 _
+                    OrElse _tempSearch.CanIDMask < 0) Then
                     s = "120:Search Item Input Error."
                 End If
             End If
