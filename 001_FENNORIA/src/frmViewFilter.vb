@@ -371,13 +371,13 @@ Public Class frmViewFilter
                     If _tempFilter.ViewFilterCanIDFormat(i) = ViewFilter.IdFormat.STANDARD Then
                         ' 2047 is 0x7FF, the largest 11-bit standard ID; 536870911 is 0x1FFFFFFF,
                         ' the largest 29-bit extended ID.
-                        If _tempFilter.ViewFilterCanID(i) > 2047 Then
+                        If _tempFilter.ViewFilterCanID(i) < 0 OrElse _tempFilter.ViewFilterCanID(i) > 2047 Then
                             ' An out-of-range value records the error but scanning goes on; an
                             ' empty cell stops the loop at once.
                             msgText = "131:View Filter Input Error."
                         End If
                     Else
-                        If _tempFilter.ViewFilterCanID(i) > 536870911 Then
+                        If _tempFilter.ViewFilterCanID(i) < 0 OrElse _tempFilter.ViewFilterCanID(i) > 536870911 Then
                             msgText = "131:View Filter Input Error."
                         End If
                     End If
@@ -388,11 +388,11 @@ Public Class frmViewFilter
                 If Mask.Length Then
                     _tempFilter.ViewFilterCanIDMask(i) = CInt(Convert.ToInt32(Mask, 16))
                     If _tempFilter.ViewFilterCanIDFormat(i) = ViewFilter.IdFormat.STANDARD Then
-                        If _tempFilter.ViewFilterCanIDMask(i) > 2047 Then
+                        If _tempFilter.ViewFilterCanIDMask(i) < 0 OrElse _tempFilter.ViewFilterCanIDMask(i) > 2047 Then
                             msgText = "131:View Filter Input Error."
                         End If
                     Else
-                        If _tempFilter.ViewFilterCanIDMask(i) > 536870911 Then
+                        If _tempFilter.ViewFilterCanIDMask(i) < 0 OrElse _tempFilter.ViewFilterCanIDMask(i) > 536870911 Then
                             msgText = "131:View Filter Input Error."
                         End If
                     End If
