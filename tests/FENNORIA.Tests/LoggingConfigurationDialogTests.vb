@@ -42,6 +42,8 @@ Public Class LoggingConfigurationDialogTests
     <Fact>
     Public Sub ATickedFirstRowStaysTickedWhenTheCurrentCellMoves()
         ' Under Mono a check box cell that becomes current without a click began editing with False.
+        ' The main window starts with no filter rows, whatever another test left in default.lss or default.yvf.
+        File.Delete(FENNORIA_Shared.getAZ992AppDataFolder() & "default.lss")
         File.Delete(FENNORIA_Shared.getAZ992AppDataFolder() & "default.yvf")
         Using main As frmMain = NewMain()
             Assert.Empty(WithModal(Sub() CallPrivate(main, "execLoggingConfiguration"),
