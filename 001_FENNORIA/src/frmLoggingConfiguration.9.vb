@@ -109,17 +109,17 @@ Partial Public Class frmLoggingConfiguration
 
                     If dgvLoggingConfigurationCAN2Send.RowCount > 0 Then
                         ' The minimum cycle grows with the row count and shrinks as the bus gets
-                        ' faster. CInt rounds halves to even, so at 250K, 4 rows give (3/2 → 2) +
-                        ' 1 = 3 and 6 rows give (5/2 → 2) + 1 = 3. At 500K, 3 rows give (2/4 → 0)
-                        ' + 1 = 1 and 7 rows give (6/4 → 2) + 1 = 3. Any baud text not listed
+                        ' faster. "\" divides as integers, so the minimum is the ceiling of the row
+                        ' count / 2 at 250K and / 4 at 500K: 4 rows give 2 and 6 rows give 3 at
+                        ' 250K; 3 rows give 1 and 7 rows give 2 at 500K. Any baud text not listed
                         ' counts as 1.
                         Select Case cmbLoggingConfigurationCAN2LoggingBaud.GetItemText(cmbLoggingConfigurationCAN2LoggingBaud.SelectedItem)
                             Case STR_125K
                                 G_Count = dgvLoggingConfigurationCAN2Send.RowCount
                             Case STR_250K
-                                G_Count = CInt((dgvLoggingConfigurationCAN2Send.RowCount - 1) / 2) + 1
+                                G_Count = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 2 + 1
                             Case STR_500K
-                                G_Count = CInt((dgvLoggingConfigurationCAN2Send.RowCount - 1) / 4) + 1
+                                G_Count = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 4 + 1
                             Case Else
                                 G_Count = 1
                         End Select

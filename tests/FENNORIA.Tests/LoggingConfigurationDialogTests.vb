@@ -74,4 +74,27 @@ Public Class LoggingConfigurationDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FourSendRowsAt250KbpsTakeASendCycleOfTwo()
+        Using dlg As New frmLoggingConfiguration(New CommAir, New LoggingConfiguration)
+            dlg.Show()
+            ' The lowest cycle at 250Kbps is one per two rows, rounded up.
+            Dim check As Func(Of String, ComboBox, DataGridView, TextBox, String) =
+                Function(can, baud, grid, cycle)
+                    baud.SelectedIndex = 1
+                    For i As Integer = 0 To 3
+                        CallPrivate(dlg, "btnLoggingConfiguration" & can & "SendAdd_Click", Nothing, EventArgs.Empty)
+                        grid.Rows(i).Cells(2).Value = "100"
+                        grid.Rows(i).Cells(3).Value = "1"
+                        grid.Rows(i).Cells(4).Value = "00"
+                    Next
+                    cycle.Text = "2"
+                    Return CStr(CallPrivate(dlg, "save" & can & "Send"))
+                End Function
+            Assert.Equal("", check("CAN1", dlg.cmbLoggingConfigurationCAN1LoggingBaud, dlg.dgvLoggingConfigurationCAN1Send, dlg.txtLoggingConfigurationCAN1SendCycle))
+            Assert.Equal("", check("CAN2", dlg.cmbLoggingConfigurationCAN2LoggingBaud, dlg.dgvLoggingConfigurationCAN2Send, dlg.txtLoggingConfigurationCAN2SendCycle))
+            dlg.Close()
+        End Using
+    End Sub
+
 End Class
