@@ -10,7 +10,7 @@ export FENNORIA_AIR_PORT=${FENNORIA_AIR_PORT:-50000}
 export FENNORIA_AIR_DATA=${FENNORIA_AIR_DATA:-$HOME/fennoria-air}
 export FENNORIA_AIR_SERIAL=${FENNORIA_AIR_SERIAL:-A0000001}
 export FENNORIA_AIR_VERSION=${FENNORIA_AIR_VERSION:-15090210}
-dotnet build 001_FENNORIA/src/FENNORIA.vbproj -nologo -v q
+dotnet build FENNORIA/FENNORIA.vbproj -nologo -v q
 dotnet build stubs/AirDevice/AirDevice.csproj -nologo -v q
 mono stubs/AirDevice/bin/Debug/net48/AirDevice.exe &
 air=$!
@@ -25,4 +25,4 @@ done
 mkdir -p stubs/bin && gcc -shared -fPIC -O2 -o stubs/bin/libusb-1.0.so.0 stubs/libusb-1.0.c
 export LD_LIBRARY_PATH="$PWD/stubs/bin${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 export MONO_IOMAP=all
-mono 001_FENNORIA/src/bin/Debug/net48/FENNORIA.exe
+mono FENNORIA/bin/Debug/net48/FENNORIA.exe
