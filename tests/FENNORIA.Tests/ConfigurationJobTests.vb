@@ -108,21 +108,21 @@ Public Class ConfigurationJobTests
     <Fact>
     Public Sub ConfigurationFilesOnTheAirAreSavedLoadedSelectedAndPurged()
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
-            Dim saveJob6 As Action =
+            Dim saveKept As Action =
                 Sub()
                     _answers.Run(Sub() CallPrivate(main, "execSaveConfigurationFileToAir"),
                         Sub(dlg As frmSaveConfigurationFile)
-                            dlg.txtSaveConfigurationFileName.Text = "job6"
+                            dlg.txtSaveConfigurationFileName.Text = "kept"
                             dlg.btnSaveConfigurationFileSave.PerformClick()
                         End Sub)
                 End Sub
             FillRich(LoggingConfigurationOf(main))
-            saveJob6()
+            saveKept()
             LoggingConfigurationOf(main).CycleSampling = 5
             Dim saved As String = LoggingConfigurationOf(main).getLoggingConfigurationString()
-            saveJob6()
-            Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
-            Assert.Equal(saved, File.ReadAllText(Path.Combine(dev.DataFolder, "config", "job6.LSS")))
+            saveKept()
+            Assert.Contains("Configuration File : kept.LSS", main.lblLoggerFirmwareVersion.Text)
+            Assert.Equal(saved, File.ReadAllText(Path.Combine(dev.DataFolder, "config", "kept.LSS")))
             File.WriteAllText(Path.Combine(dev.DataFolder, "config", "OTHER.LSS"), saved)
 
             Dim shown As String = ""
@@ -131,14 +131,14 @@ Public Class ConfigurationJobTests
             _answers.Run(Sub() CallPrivate(main, "execLoadConfigurationFileFromAir"),
                 Sub(dlg As frmLoadConfigurationFile)
                     shown = Items(dlg.lstLoadConfigurationFile)
-                    dlg.lstLoadConfigurationFile.SelectedItem = "job6.LSS"
+                    dlg.lstLoadConfigurationFile.SelectedItem = "kept.LSS"
                     dlg.btnLoadConfigurationFileLoad.PerformClick()
                 End Sub)
-            Assert.Equal("job6.LSS/OTHER.LSS", shown)
+            Assert.Equal("kept.LSS/OTHER.LSS", shown)
             Assert.Equal(saved, LoggingConfigurationOf(main).getLoggingConfigurationString())
-            Assert.Contains("Configuration File : job6.LSS", main.lblLoggerFirmwareVersion.Text)
+            Assert.Contains("Configuration File : kept.LSS", main.lblLoggerFirmwareVersion.Text)
 
-            For Each pick As String In {"job6.LSS", Nothing}
+            For Each pick As String In {"kept.LSS", Nothing}
                 _answers.Run(Sub() CallPrivate(main, "execSelectCurrentConfigurationFile"),
                     Sub(dlg As frmSelectCurrentConfigurationFile)
                         shown = dlg.txtSelectCurrentConfigurationFileName.Text
@@ -146,7 +146,7 @@ Public Class ConfigurationJobTests
                         If pick Is Nothing Then dlg.btnSelectCurrentConfigurationFileCancel.PerformClick() Else dlg.btnSelectCurrentConfigurationFileSelect.PerformClick()
                     End Sub)
             Next
-            Assert.Equal("job6.LSS", shown)
+            Assert.Equal("kept.LSS", shown)
 
             For Each purge As Boolean In {True, False}
                 _answers.Run(Sub() CallPrivate(main, "execPurgeConfigurationFile"),
@@ -156,10 +156,10 @@ Public Class ConfigurationJobTests
                         If purge Then dlg.btnPurgeConfigurationFilePurge.PerformClick() Else dlg.btnPurgeConfigurationFileCancel.PerformClick()
                     End Sub)
             Next
-            Assert.Equal("job6.LSS", shown)
+            Assert.Equal("kept.LSS", shown)
 
             ' A name that takes more bytes than characters reaches the unit whole.
-            Dim longer As String = "j" & ChrW(&HF6) & "b7.LSS"
+            Dim longer As String = "k" & ChrW(&HF6) & "nf.LSS"
             _answers.Run(Sub() CallPrivate(main, "execSaveConfigurationFileToAir"),
                 Sub(dlg As frmSaveConfigurationFile)
                     dlg.txtSaveConfigurationFileName.Text = longer
@@ -193,7 +193,7 @@ Public Class ConfigurationJobTests
 
     <Fact>
     Public Sub ScenarioFileIsTransferredThenSelectedAndNotSelected()
-        Dim scenario As String = Path.Combine(Path.GetTempPath(), "JOB6SCN.CSV")
+        Dim scenario As String = Path.Combine(Path.GetTempPath(), "SCENARIO.CSV")
         File.WriteAllText(scenario, "1,2,3" & vbCrLf)
         Using dev As New StandInDevice, main As frmMain = ConnectedMain(dev)
             _answers.Run(Sub() CallPrivate(main, "execTransferToAir"), Sub(f) ChooseFile(main.dlgFileOpen, scenario))
@@ -204,15 +204,15 @@ Public Class ConfigurationJobTests
                     shown = Items(dlg.lstSelectCurrentSenarioFile)
                     dlg.btnSelectCurrentSenarioFileSelect.PerformClick()
                 End Sub)
-            Assert.Equal("JOB6SCN.CSV", shown)
-            Assert.EndsWith(vbNewLine & "Senario File : JOB6SCN.CSV", main.lblLoggerFirmwareVersion.Text)
+            Assert.Equal("SCENARIO.CSV", shown)
+            Assert.EndsWith(vbNewLine & "Senario File : SCENARIO.CSV", main.lblLoggerFirmwareVersion.Text)
 
             _answers.Run(Sub() CallPrivate(main, "execSelectCurrentSenarioFile"),
                 Sub(dlg As frmSelectCurrentSenarioFile)
                     shown = dlg.txtSelectCurrentSenarioFileName.Text
                     dlg.btnSelectCurrentSenarioFileDelete.PerformClick()
                 End Sub)
-            Assert.Equal("JOB6SCN.CSV", shown)
+            Assert.Equal("SCENARIO.CSV", shown)
             Assert.DoesNotContain("Senario File", main.lblLoggerFirmwareVersion.Text)
             Assert.Equal({"Transfer to air Finish."}, _answers.Messages)
             main.Close()
@@ -306,7 +306,7 @@ Public Class ConfigurationJobTests
 
     <Fact>
     Public Sub ConfigurationFileSavedToPCLoadsBackTheSame()
-        Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6ROUND.LSS")
+        Dim lss As String = Path.Combine(Path.GetTempPath(), "ROUND.LSS")
         File.Delete(lss)
         Using main As frmMain = NewMain()
             FillRich(LoggingConfigurationOf(main))
@@ -323,7 +323,7 @@ Public Class ConfigurationJobTests
 
             Assert.Equal(saved, LoggingConfigurationOf(main).getLoggingConfigurationString())
             Assert.Equal(saved, File.ReadAllText(lss))
-            Assert.Contains("Configuration File : JOB6ROUND.LSS", main.lblLoggerFirmwareVersion.Text)
+            Assert.Contains("Configuration File : ROUND.LSS", main.lblLoggerFirmwareVersion.Text)
             Assert.Empty(_answers.Messages)
             main.Close()
         End Using
@@ -331,7 +331,7 @@ Public Class ConfigurationJobTests
 
     <Fact>
     Public Sub FileThatIsNoConfigurationGives119AndChangesNothing()
-        Dim lss As String = Path.Combine(Path.GetTempPath(), "JOB6BAD.LSS")
+        Dim lss As String = Path.Combine(Path.GetTempPath(), "NOCONF.LSS")
         File.WriteAllText(lss, "[CAN1]" & vbCrLf & "Enable '1'" & vbCrLf & "Baudrate '9'" & vbCrLf & "[END]" & vbCrLf)
         Using main As frmMain = NewMain()
             FillRich(LoggingConfigurationOf(main))
