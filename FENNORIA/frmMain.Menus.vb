@@ -470,7 +470,7 @@ Partial Public Class frmMain
                 ' The limit is 4 * 1024 * 1024 = 4,194,304 bytes, and a file of exactly that size
                 ' is accepted. The GoTo skips reading, and the non-empty errMsg also skips every
                 ' send step after the label.
-                If fileInfo.Length > (1024 * 1024 * 4) Then
+                If fileInfo.Length > DOWNLOAD_FILESIZE_MAX Then
                     errMsg = "152:File Size Error."
                     GoTo endSub
                 End If
@@ -686,7 +686,7 @@ endSub:
 
                 fileInfo.Refresh()
 
-                If fileInfo.Length > (1024 * 1024 * 4) Then
+                If fileInfo.Length > DOWNLOAD_FILESIZE_MAX Then
                     errMsg = "152:File Size Error."
                     GoTo endSub
                 End If
@@ -820,7 +820,7 @@ endSub:
 
                 fileInfo.Refresh()
 
-                If fileInfo.Length > (1024 * 1024 * 4) Then
+                If fileInfo.Length > DOWNLOAD_FILESIZE_MAX Then
                     errMsg = "152:File Size Error."
                     GoTo endSub
                 End If
@@ -954,7 +954,7 @@ endSub:
 
                 fileInfo.Refresh()
 
-                If fileInfo.Length > (1024 * 1024 * 4) Then
+                If fileInfo.Length > DOWNLOAD_FILESIZE_MAX Then
                     errMsg = "152:File Size Error."
                     GoTo endSub
                 End If
