@@ -38,13 +38,13 @@ namespace FieldProgramer
 
         public uint StartRecieveDataThread()
         {
-            Thread thread = null;
-            // The thread is kept so CloseDevice can stop and join it; the method always returns 0.
-            thread = new Thread(RecieveDataThread);
+            // The thread is kept so CloseDevice can stop and join it; the method always returns
+            // USBERR_NORMAL.
+            Thread thread = new Thread(RecieveDataThread);
             thread.IsBackground = true;
             recvThread = thread;
             thread.Start();
-            return 0u;
+            return USBERR_NORMAL;
         }
     }
 }
