@@ -209,7 +209,7 @@ Partial Public Class frmLoggingConfiguration
                         count = 0
                 End Select
 
-                ' A table with no rows, or more than DATAFILTER_Max rows, is skipped completely,
+                ' A table with no rows, or more than RECEIVEDATA_FILTER_PAGE_MAX rows, is skipped
                 ' and its stored count keeps its earlier value. The count is stored before the
                 ' rows are validated.
                 If (1 <= count) AndAlso (count <= LoggingConfiguration.RECEIVEDATA_FILTER_PAGE_MAX) Then
