@@ -141,7 +141,7 @@ namespace AirDevice
                     if (error != null) { Err(error); return; }
                     _monitor = monitor; Ack(); break;
                 case "lc31": // end monitoring: the session becomes a log file
-                    if (_monitor != null) name = _store.WriteLog(_monitor);
+                    if (_monitor != null) _store.WriteLog(_monitor);
                     _monitor = null; Ack(); break;
                 case "lc32": // put a one-shot frame on the bus
                     Ack();
