@@ -367,7 +367,7 @@ Public Class frmViewFilter
                 If id.Length Then
                     ' A bad hex digit makes Convert.ToInt32 throw, and the Catch below turns that
                     ' into the 131 message.
-                    _tempFilter.ViewFilterCanID(i) = CInt(Convert.ToInt32(id, 16))
+                    _tempFilter.ViewFilterCanID(i) = Convert.ToInt32(id, 16)
                     If _tempFilter.ViewFilterCanIDFormat(i) = ViewFilter.IdFormat.STANDARD Then
                         ' 2047 is 0x7FF, the largest 11-bit standard ID; 536870911 is 0x1FFFFFFF,
                         ' the largest 29-bit extended ID.
@@ -386,7 +386,7 @@ Public Class frmViewFilter
                     Exit Try
                 End If
                 If Mask.Length Then
-                    _tempFilter.ViewFilterCanIDMask(i) = CInt(Convert.ToInt32(Mask, 16))
+                    _tempFilter.ViewFilterCanIDMask(i) = Convert.ToInt32(Mask, 16)
                     If _tempFilter.ViewFilterCanIDFormat(i) = ViewFilter.IdFormat.STANDARD Then
                         If _tempFilter.ViewFilterCanIDMask(i) < 0 OrElse _tempFilter.ViewFilterCanIDMask(i) > 2047 Then
                             msgText = "131:View Filter Input Error."
