@@ -10,8 +10,8 @@ Partial Public Class frmLoggingConfiguration
         Dim send_data_array() As String
         Dim i As Integer
         Dim j As Integer
-        Dim G_Count As Integer
-        Dim G_Cycle As Integer
+        Dim sendcnt As Integer
+        Dim sendCycle As Integer
 
         ' The function-name variable holds the error. "" means success. Each later step runs only
         ' while it is still empty, so the first error found is the one returned.
@@ -105,7 +105,7 @@ Partial Public Class frmLoggingConfiguration
                 ' A cycle value is required even when the grid has no rows. CInt throws on
                 ' non-numeric text, which ends in the general error.
                 If txtLoggingConfigurationCAN2SendCycle.Text.Length <> 0 Then
-                    G_Cycle = CInt(txtLoggingConfigurationCAN2SendCycle.Text)
+                    sendCycle = CInt(txtLoggingConfigurationCAN2SendCycle.Text)
 
                     If dgvLoggingConfigurationCAN2Send.RowCount > 0 Then
                         ' The minimum cycle grows with the row count and shrinks as the bus gets
@@ -115,22 +115,22 @@ Partial Public Class frmLoggingConfiguration
                         ' counts as 1.
                         Select Case cmbLoggingConfigurationCAN2LoggingBaud.GetItemText(cmbLoggingConfigurationCAN2LoggingBaud.SelectedItem)
                             Case STR_125K
-                                G_Count = dgvLoggingConfigurationCAN2Send.RowCount
+                                sendcnt = dgvLoggingConfigurationCAN2Send.RowCount
                             Case STR_250K
-                                G_Count = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 2 + 1
+                                sendcnt = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 2 + 1
                             Case STR_500K
-                                G_Count = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 4 + 1
+                                sendcnt = (dgvLoggingConfigurationCAN2Send.RowCount - 1) \ 4 + 1
                             Case Else
-                                G_Count = 1
+                                sendcnt = 1
                         End Select
                     Else
-                        G_Count = 1
+                        sendcnt = 1
                     End If
 
-                    ' The accepted cycle is from G_Count to 5000, both ends included. At 125K with
+                    ' The accepted cycle is from sendcnt to 5000, both ends included. At 125K with
                     ' 8 rows, 8 is the smallest value that passes.
-                    If G_Count <= G_Cycle AndAlso G_Cycle <= 5000 Then
-                        _tempConf.CANxSendCycle(1) = G_Cycle
+                    If sendcnt <= sendCycle AndAlso sendCycle <= 5000 Then
+                        _tempConf.CANxSendCycle(1) = sendCycle
                     Else
                         saveCAN2Send = "110:Logging Configuration Set Error.(CAN2 SendCycle)"
                     End If
