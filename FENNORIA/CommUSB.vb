@@ -19,6 +19,8 @@ Public Class CommUSB
     Public Const USBERR_SND_TIMEOUT As UInt32 = &H20001021
     Public Const USBERR_NOT_MEMALLOC As UInt32 = &H20001040
     Public Const USBERR_INV_STATUS As UInt32 = &H20001080
+    ' The size of the one unmanaged buffer (4 MiB); no copy into it may be longer.
+    Private Const BUFFER_SIZE As Integer = 4194304
 #End Region
 
 #Region "変数宣言"
@@ -52,7 +54,7 @@ Public Class CommUSB
     Public Sub New()
         af930usb = New libProgrammerUSB()
         'バッファのアロケート
-        ipBuff = Marshal.AllocCoTaskMem(4194304)
+        ipBuff = Marshal.AllocCoTaskMem(BUFFER_SIZE)
 
         _blnUsbOpen = False
     End Sub
@@ -325,7 +327,7 @@ Public Class CommUSB
     Private Sub StringToIntptr(ByVal s As String)
         Dim ab As Byte() = enc.GetBytes(s)
 
-        Marshal.Copy(ab, 0, ipBuff, Math.Min(ab.Length, 4194304))
+        Marshal.Copy(ab, 0, ipBuff, Math.Min(ab.Length, BUFFER_SIZE))
 
     End Sub
 
@@ -343,7 +345,7 @@ Public Class CommUSB
     ''' </summary>
     ''' <param name="bytearray">byte配列</param>
     Private Sub BytearrayToIntPtr(ByVal bytearray As Byte())
-        Marshal.Copy(bytearray, 0, ipBuff, Math.Min(bytearray.Length, 4194304))
+        Marshal.Copy(bytearray, 0, ipBuff, Math.Min(bytearray.Length, BUFFER_SIZE))
     End Sub
 
     ''' <summary>
